@@ -349,7 +349,7 @@ namespace MeldaVex._0
         /// in globals.cul. Matching is exact and case-sensitive, so "German" or an empty value
         /// gives "en". SetlangCombobox expects exactly these culture strings.
         /// </summary>
-        private void getandsetlang()
+        internal static void getandsetlang()
         {
             string lang = "";
             lang = globals.db.Getlanguage();

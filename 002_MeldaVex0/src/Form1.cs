@@ -9,11 +9,11 @@ using System.Drawing.Printing;
 using System.Management;
 using System.Resources;
 using System.Windows.Forms;
-using Backup;
 namespace MeldaVex._0
 {
 	public partial class Form1 : Form
 	{
+		private System.ComponentModel.IContainer components = null;
 		internal SplitContainer SplitContainer1;
 		/// <summary>
 		/// Controls for the backup screen: manual or advanced scheduling by weekday or date with a

@@ -15,7 +15,6 @@ using System.Threading;
 using System.Diagnostics;
 using NLog;
 using BackupDll;
-using SyncQuick_Backup;
 
 namespace MeldaVex._0
 {

@@ -1,0 +1,53 @@
+/*
+ * Unlocks a drive locked by Lock: the entries in its lock folder move back to the drive's root and
+ * the lock folder, with the password file, is removed.
+ */
+using System.IO;
+
+namespace BackupDll
+{
+    public class Unlock
+    {
+        /// <summary>
+        /// Unlocks the drive with the given letter; true when every entry is back and the lock folder is gone.
+        /// </summary>
+        public bool UnLockDisk(string drive)
+        {
+            return UnlockRoot(drive + ":\\");
+        }
+
+        internal bool UnlockRoot(string root)
+        {
+            try
+            {
+                string lockFolder = Path.Combine(root, "recycler" + Lock.Guid);
+                foreach (FileSystemInfo entry in new DirectoryInfo(lockFolder).GetFileSystemInfos())
+                {
+                    if (entry.Name == "~~bp~~" + Lock.Guid)
+                    {
+                        continue;
+                    }
+                    string target = Path.Combine(root, entry.Name);
+                    if (entry is DirectoryInfo)
+                    {
+                        Directory.Move(entry.FullName, target);
+                    }
+                    else
+                    {
+                        File.Move(entry.FullName, target);
+                    }
+                }
+                Directory.Delete(lockFolder, true);
+                return true;
+            }
+            catch (IOException)
+            {
+                return false;
+            }
+            catch (System.UnauthorizedAccessException)
+            {
+                return false;
+            }
+        }
+    }
+}

@@ -1,0 +1,28 @@
+/*
+ * The modal warning shown before the automatic shutdown: the message, and an OK button that closes
+ * it.
+ */
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace MeldaVex._0
+{
+    public class myMessagebox : Form
+    {
+        public myMessagebox(string message, string caption)
+        {
+            Text = caption;
+            FormBorderStyle = FormBorderStyle.FixedDialog;
+            StartPosition = FormStartPosition.CenterScreen;
+            MaximizeBox = false;
+            MinimizeBox = false;
+            TopMost = true;
+            ClientSize = new Size(360, 120);
+            Label label = new Label { Text = message, Location = new Point(12, 12), Size = new Size(336, 60) };
+            Button ok = new Button { Text = "OK", DialogResult = DialogResult.OK, Location = new Point(142, 82), Size = new Size(75, 26) };
+            Controls.Add(label);
+            Controls.Add(ok);
+            AcceptButton = ok;
+        }
+    }
+}
