@@ -45,7 +45,13 @@ Imports Microsoft.Win32
     Public Overrides Sub Install(ByVal savedState As System.Collections.IDictionary)
         MyBase.Install(savedState)
 
-
+        ' The customer dialog opens the language dialog itself once the serial is valid; both
+        ' flags are read after the dialogs close, and the host rolls back unless both were confirmed.
+        Dim Frm As New CustomerInfo
+        Frm.ShowDialog()
+        If Not (CustomModule.Validated1 And CustomModule.validated2) Then
+            Throw New InstallException("The customer information or the language was not confirmed.")
+        End If
     End Sub
     ' Override the Rollback method.
     Public Overrides Sub Rollback(ByVal mySavedState As System.Collections.IDictionary)
