@@ -11,7 +11,7 @@ runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 passed=0
 failed=0
 for dll in 002_MeldaVex0/tests/bin/Debug/net48/MeldaVex.Tests.dll 001_CustomInstaller/tests/bin/Debug/net48/CustomInstaller.Tests.dll; do
-    out=$(xvfb-run -a mono "$runner" "$dll" -noshadow 2>&1)
+    out=$(xvfb-run -a mono "$runner" "$dll" -noshadow -noappdomain 2>&1)
     echo "$out"
     summary=$(echo "$out" | grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" | tail -1)
     if [ -z "$summary" ]; then

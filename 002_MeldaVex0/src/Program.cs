@@ -20,39 +20,27 @@ namespace MeldaVex._0
         {
             Application.EnableVisualStyles();
             Application.SetCompatibleTextRenderingDefault(false);
-            globals.db = OpenDatabase(ConfigurationManager.ConnectionStrings["MeldaVex"].ConnectionString);
-            // The running window's tmrMaximizeWindow sees the flag and brings itself back.
-            if (Process.GetProcessesByName("MeldaVex").Length > 1)
+            Form1 form = Start(ConfigurationManager.ConnectionStrings["MeldaVex"].ConnectionString);
+            if (form != null)
             {
-                globals.db.DuplicateApp();
-                return;
+                Application.Run(form);
             }
-            globals.db.SelectAndInsertfromInstalltable();
-            Application.Run(CreateMainForm(globals.db.CheckStartup()));
         }
 
         /// <summary>
-        /// A relative data source is taken beside the program.
+        /// Returns the main window, or null when MeldaVex already runs: the running window's
+        /// tmrMaximizeWindow then sees the flag set here and brings itself back.
         /// </summary>
-        internal static DBHelper OpenDatabase(string connectionString)
+        internal static Form1 Start(string connectionString)
         {
-            SQLiteConnectionStringBuilder builder = new SQLiteConnectionStringBuilder(connectionString);
-            builder.DataSource = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, builder.DataSource);
-            if (!File.Exists(builder.DataSource))
+            globals.db = OpenDatabase(connectionString);
+            if (Process.GetProcessesByName("MeldaVex").Length > 1)
             {
-                using (SQLiteConnection cn = new SQLiteConnection(builder.ToString()))
-                {
-                    cn.Open();
-                    SQLiteCommand cmd = cn.CreateCommand();
-                    cmd.CommandText = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "schema.sql"));
-                    cmd.ExecuteNonQuery();
-                }
+                globals.db.DuplicateApp();
+                return null;
             }
-            return new DBHelper(builder.ToString());
-        }
-
-        internal static Form1 CreateMainForm(bool startHidden)
-        {
+            globals.db.SelectAndInsertfromInstalltable();
+            bool startHidden = globals.db.CheckStartup();
             Form1.getandsetlang();
             globals.lang = globals.cul.Substring(0, 2);
             Form1 form = new Form1();
@@ -62,6 +50,27 @@ namespace MeldaVex._0
                 form.Shown += (sender, e) => form.Visible = false;
             }
             return form;
+        }
+
+        /// <summary>
+        /// A relative data source is taken beside the program, where schema.sql ships too.
+        /// </summary>
+        internal static DBHelper OpenDatabase(string connectionString)
+        {
+            string home = Path.GetDirectoryName(typeof(Program).Assembly.Location);
+            SQLiteConnectionStringBuilder builder = new SQLiteConnectionStringBuilder(connectionString);
+            builder.DataSource = Path.Combine(home, builder.DataSource);
+            if (!File.Exists(builder.DataSource))
+            {
+                using (SQLiteConnection cn = new SQLiteConnection(builder.ToString()))
+                {
+                    cn.Open();
+                    SQLiteCommand cmd = cn.CreateCommand();
+                    cmd.CommandText = File.ReadAllText(Path.Combine(home, "schema.sql"));
+                    cmd.ExecuteNonQuery();
+                }
+            }
+            return new DBHelper(builder.ToString());
         }
     }
 }

@@ -1,0 +1,102 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using MeldaVex._0;
+
+[assembly: Xunit.CollectionBehavior(DisableTestParallelization = true)]
+
+/// <summary>
+/// MeldaVex started through Program.Start on a fresh database in a temporary folder, shown, with
+/// its handlers called as a click would and every message box answered and recorded.
+/// </summary>
+sealed class App : IDisposable
+{
+    const BindingFlags All = BindingFlags.Instance | BindingFlags.Static | BindingFlags.Public | BindingFlags.NonPublic;
+    public readonly string Dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName());
+    public readonly Form1 Form;
+    public readonly List<string> Messages = new List<string>();
+    /// <summary>The answer given to the next message boxes.</summary>
+    public DialogResult Answer = DialogResult.OK;
+    readonly Timer answering = new Timer { Interval = 50 };
+
+    public App(Action<string> beforeStart = null)
+    {
+        Directory.CreateDirectory(Dir);
+        globals.cul = "en";
+        globals.lang = "en";
+        beforeStart?.Invoke(Path.Combine(Dir, "MeldaVex.db"));
+        Form = Program.Start("Data Source=" + Path.Combine(Dir, "MeldaVex.db"));
+        answering.Tick += (s, e) =>
+        {
+            foreach (Form f in Application.OpenForms.Cast<Form>().ToArray())
+            {
+                if (f.Visible && f.GetType().Name == "MessageBoxForm")
+                {
+                    Messages.Add((string)f.GetType().GetField("msgbox_text", All).GetValue(f));
+                    f.DialogResult = Answer;
+                }
+            }
+        };
+        answering.Start();
+        Form.Show();
+        Application.DoEvents();
+    }
+
+    public T Get<T>(string name) => (T)typeof(Form1).GetField(name, All).GetValue(Form);
+
+    /// <summary>Calls a handler of Form1 and returns the message texts it showed.</summary>
+    public List<string> Click(string handler)
+    {
+        int before = Messages.Count;
+        typeof(Form1).GetMethod(handler, All).Invoke(Form, new object[] { null, EventArgs.Empty });
+        Application.DoEvents();
+        return Messages.Skip(before).ToList();
+    }
+
+    /// <summary>The message a resource key of Form1 stands for, in English.</summary>
+    public string Text(string key) => Form.resources1.GetString(key);
+
+    /// <summary>Pumps the window's messages until the condition holds, for work done on other threads.</summary>
+    public bool WaitFor(Func<bool> condition)
+    {
+        DateTime end = DateTime.Now.AddSeconds(20);
+        while (!condition() && DateTime.Now < end)
+        {
+            Application.DoEvents();
+            System.Threading.Thread.Sleep(20);
+        }
+        return condition();
+    }
+
+    public string[] Row(string grid, int index) =>
+        Get<DataGridView>(grid).Rows[index].Cells.Cast<DataGridViewCell>().Select(c => c.Value.ToString()).ToArray();
+
+    public void Select(string grid, int index)
+    {
+        DataGridView view = Get<DataGridView>(grid);
+        view.ClearSelection();
+        view.Rows[index].Selected = true;
+    }
+
+    /// <summary>A folder under the test's folder, in the backslash form the program builds its paths in.</summary>
+    public string Folder(string name, params string[] files)
+    {
+        string path = Path.Combine(Dir, name);
+        Directory.CreateDirectory(path);
+        foreach (string file in files)
+        {
+            File.WriteAllText(Path.Combine(path, file), file);
+        }
+        return path.Replace('/', '\\');
+    }
+
+    public void Dispose()
+    {
+        answering.Dispose();
+        Form.Dispose();
+        Application.DoEvents();
+    }
+}
