@@ -312,11 +312,11 @@ namespace MeldaVex._0
 
                     string destinationPath = null;
 
-                    // Substring starts at the last backslash and keeps it. For example,
-                    // C:\Data\Photos with E:\Backup gives "E:\Backup" + "\" + "\Photos". A source
-                    // with no backslash makes LastIndexOf return -1, Substring throws, and the
-                    // catch reports BakupERROR.
-                    destinationPath = DestinationPath + "\\" + SourcePath.Substring(SourcePath.LastIndexOf("\\"), SourcePath.Length - SourcePath.LastIndexOf("\\"));
+                    // Substring starts at the last separator, backslash or slash, and keeps it. For
+                    // example, C:\Data\Photos with E:\Backup gives "E:\Backup" + "\" + "\Photos". A
+                    // source with no separator makes LastIndexOfAny return -1, Substring throws, and
+                    // the catch reports BakupERROR.
+                    destinationPath = DestinationPath + "\\" + SourcePath.Substring(SourcePath.LastIndexOfAny(new[] { '\\', '/' }), SourcePath.Length - SourcePath.LastIndexOfAny(new[] { '\\', '/' }));
                    
                     if (!Directory.Exists(destinationPath))
                     {
@@ -416,7 +416,7 @@ namespace MeldaVex._0
 
                     string destinationPath = null;
 
-                    destinationPath = DestinationPath + "\\" + SourcePath.Substring(SourcePath.LastIndexOf("\\"), SourcePath.Length - SourcePath.LastIndexOf("\\"));
+                    destinationPath = DestinationPath + "\\" + SourcePath.Substring(SourcePath.LastIndexOfAny(new[] { '\\', '/' }), SourcePath.Length - SourcePath.LastIndexOfAny(new[] { '\\', '/' }));
 
                     if (!Directory.Exists(destinationPath))
                     {

@@ -487,9 +487,9 @@ namespace MeldaVex._0
         {
             if (!Dst.EndsWith(Path.DirectorySeparatorChar.ToString()))
             {
-                // The name is taken after the last backslash, so Src must use backslashes and must
-                // not end with one.
-                var sourceSplit1 = Src.Substring(Src.LastIndexOf(@"\") + 1, Src.Length - Src.LastIndexOf(@"\") - 1);
+                // The name is taken after the last separator, backslash or slash, so Src must not
+                // end with one.
+                var sourceSplit1 = Src.Substring(Src.LastIndexOfAny(new[] { '\\', '/' }) + 1, Src.Length - Src.LastIndexOfAny(new[] { '\\', '/' }) - 1);
                 Dst = (Dst + Path.DirectorySeparatorChar);
                 Dst = Dst + sourceSplit1 + Path.DirectorySeparatorChar;
             }

@@ -98,5 +98,8 @@ sealed class App : IDisposable
         answering.Dispose();
         Form.Dispose();
         Application.DoEvents();
+        // What the window left to finalizers goes now, while the display is still there.
+        GC.Collect();
+        GC.WaitForPendingFinalizers();
     }
 }

@@ -125,7 +125,8 @@ public class BackupTests
         using (App app = new App())
         {
             DateTime now = DateTime.Now;
-            globals.db.AddIntoBackuptable(app.Folder("dated", "d.txt"), app.Folder("dst"), "", now.ToShortDateString(), Time(now), "Date");
+            // A folder picked with the browse button comes with slashes under Mono.
+            globals.db.AddIntoBackuptable(app.Folder("dated", "d.txt").Replace('\\', '/'), app.Folder("dst"), "", now.ToShortDateString(), Time(now), "Date");
             globals.db.AddIntoBackuptable(app.Folder("daily", "e.txt"), app.Folder("dst"), "2", now.ToShortDateString(), Time(now), "Day");
             app.Click("btnBackup_Click");
             typeof(Form1).GetMethod("bindBackupList", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(app.Form, null);
