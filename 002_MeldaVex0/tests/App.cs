@@ -15,15 +15,17 @@ using MeldaVex._0;
 sealed class App : IDisposable
 {
     const BindingFlags All = BindingFlags.Instance | BindingFlags.Static | BindingFlags.Public | BindingFlags.NonPublic;
-    public readonly string Dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName());
+    public readonly string Dir;
     public readonly Form1 Form;
     public readonly List<string> Messages = new List<string>();
     /// <summary>The answer given to the next message boxes.</summary>
     public DialogResult Answer = DialogResult.OK;
     readonly Timer answering = new Timer { Interval = 50 };
 
-    public App(Action<string> beforeStart = null)
+    /// <summary>Starts on the database in dir (a new folder when null), after beforeStart has had the database's path.</summary>
+    public App(Action<string> beforeStart = null, string dir = null)
     {
+        Dir = dir ?? Path.Combine(Path.GetTempPath(), Path.GetRandomFileName());
         Directory.CreateDirectory(Dir);
         globals.cul = "en";
         globals.lang = "en";
@@ -37,6 +39,11 @@ sealed class App : IDisposable
                 {
                     Messages.Add((string)f.GetType().GetField("msgbox_text", All).GetValue(f));
                     f.DialogResult = Answer;
+                }
+                else if (f.Visible && f is myMessagebox)
+                {
+                    Messages.Add(f.Controls[0].Text);
+                    f.DialogResult = DialogResult.OK;
                 }
             }
         };

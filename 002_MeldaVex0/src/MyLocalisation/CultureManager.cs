@@ -52,8 +52,8 @@ namespace MyLocalisation
             List<Control> controls = new List<Control>();
             foreach (FieldInfo field in form.GetType().GetFields(BindingFlags.Instance | BindingFlags.Public | BindingFlags.NonPublic))
             {
-                Component component = field.GetValue(form) as Component;
-                if (component == null || component == form)
+                object component = field.GetValue(form);
+                if (!(component is IComponent || component is DataGridViewColumn) || component == form)
                 {
                     continue;
                 }
