@@ -1192,10 +1192,11 @@ namespace MeldaVex._0
         #region tmrMaximizeWindow_Tick
         private void tmrMaximizeWindow_Tick(object sender, EventArgs e)
         {
-            // Acts only while the window is minimised. The timer is stopped during the
-            // globals.db.MaximizeWindow check so ticks cannot overlap it, and it is started again
-            // whatever the result; exceptions from the check or from showing the form are ignored.
-            if ((WindowState == FormWindowState.Minimized))
+            // Acts only while the window is minimised or hidden in the tray, as cmsOpen_Click does.
+            // The timer is stopped during the globals.db.MaximizeWindow check so ticks cannot
+            // overlap it, and it is started again whatever the result; exceptions from the check or
+            // from showing the form are ignored.
+            if ((WindowState == FormWindowState.Minimized | !(this.Visible)))
             {
                 tmrMaximizeWindow.Stop();
                 try

@@ -103,6 +103,7 @@ sealed class App : IDisposable
     public void Dispose()
     {
         answering.Dispose();
+        Get<NotifyIcon>("NotifyIcon1").Dispose();
         Form.Dispose();
         Application.DoEvents();
         // What the window left to finalizers goes now, while the display is still there.

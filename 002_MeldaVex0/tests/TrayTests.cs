@@ -1,0 +1,99 @@
+using System.Data.SQLite;
+using System.Windows.Forms;
+using MeldaVex._0;
+using Xunit;
+
+public class TrayTests
+{
+    [Fact]
+    public void ClosingHidesTheWindowInTheTrayAndDoubleClickOrOpenBringsItBack()
+    {
+        using (App app = new App())
+        {
+            app.Form.Close();
+            Assert.False(app.Form.IsDisposed);
+            Assert.False(app.Form.Visible);
+            typeof(Form1).GetMethod("NotifyIcon1_MouseDoubleClick", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
+                .Invoke(app.Form, new object[] { null, new MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0) });
+            Assert.True(app.Form.Visible);
+            Assert.Equal(FormWindowState.Normal, app.Form.WindowState);
+            app.Form.Close();
+            app.Click("cmsOpen_Click");
+            Assert.True(app.Form.Visible);
+            Assert.Equal(FormWindowState.Normal, app.Form.WindowState);
+        }
+    }
+
+    [Fact]
+    public void ExitAsksWhileJobsExistAndNoKeepsTheProgramInTheTray()
+    {
+        using (App app = new App())
+        {
+            globals.db.AddIntoBackuptable("\\a", "\\b", "1", "", "", "Manual");
+            app.Click("btnBackup_Click");
+            typeof(Form1).GetMethod("bindBackupList", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(app.Form, null);
+            app.Answer = DialogResult.No;
+            Assert.Equal(new[] { app.Text("S0034") }, app.Click("mnuExit_Click"));
+            Assert.False(app.Form.Visible);
+            Assert.False(app.Form.IsDisposed);
+            Assert.Equal(app.Text("S0035"), app.Get<NotifyIcon>("NotifyIcon1").BalloonTipText);
+        }
+    }
+
+    [Fact]
+    public void ASecondStartBringsTheWindowBackFromTheTrayOnce()
+    {
+        using (App app = new App())
+        {
+            app.Form.Close();
+            app.Click("tmrMaximizeWindow_Tick");
+            Assert.False(app.Form.Visible);
+            globals.db.DuplicateApp();
+            app.Click("tmrMaximizeWindow_Tick");
+            Assert.True(app.Form.Visible);
+            Assert.Equal(FormWindowState.Normal, app.Form.WindowState);
+            Assert.False(globals.db.MaximizeWindow());
+        }
+    }
+
+    [Fact]
+    public void TheStartupFlagStartsTheWindowHiddenOnce()
+    {
+        string dir;
+        using (App app = new App(db =>
+        {
+            Program.OpenDatabase("Data Source=" + db);
+            using (SQLiteConnection cn = new SQLiteConnection("Data Source=" + db))
+            {
+                cn.Open();
+                SQLiteCommand cmd = new SQLiteCommand("update tbl_sys_startup set sys_startup=@v", cn);
+                cmd.Parameters.AddWithValue("@v", "1");
+                cmd.ExecuteNonQuery();
+            }
+        }))
+        {
+            dir = app.Dir;
+            Assert.False(app.Form.Visible);
+            Assert.Equal(FormWindowState.Minimized, app.Form.WindowState);
+        }
+        using (App app = new App(dir: dir))
+        {
+            Assert.True(app.Form.Visible);
+        }
+    }
+
+    [Fact]
+    public void OnlyAnApplicationExitOrAWindowsShutdownReallyClosesTheWindow()
+    {
+        using (App app = new App())
+        {
+            var closing = typeof(Form1).GetMethod("Form1_FormClosing", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
+            FormClosingEventArgs user = new FormClosingEventArgs(CloseReason.UserClosing, false);
+            closing.Invoke(app.Form, new object[] { null, user });
+            Assert.True(user.Cancel);
+            FormClosingEventArgs exit = new FormClosingEventArgs(CloseReason.ApplicationExitCall, false);
+            closing.Invoke(app.Form, new object[] { null, exit });
+            Assert.False(exit.Cancel);
+        }
+    }
+}
