@@ -7,7 +7,6 @@
 using System;
 using System.Configuration;
 using System.Data.SQLite;
-using System.Diagnostics;
 using System.IO;
 using System.Windows.Forms;
 
@@ -34,7 +33,7 @@ namespace MeldaVex._0
         internal static Form1 Start(string connectionString)
         {
             globals.db = OpenDatabase(connectionString);
-            if (Process.GetProcessesByName("MeldaVex").Length > 1)
+            if (AlreadyRunning(connectionString))
             {
                 globals.db.DuplicateApp();
                 return null;
@@ -53,20 +52,50 @@ namespace MeldaVex._0
         }
 
         /// <summary>
-        /// A relative data source is taken beside the program, where schema.sql ships too.
+        /// Held while this MeldaVex runs: a lock on a file beside its database.
+        /// </summary>
+        static FileStream instanceLock;
+
+        /// <summary>
+        /// Another MeldaVex runs on the same database when the lock file beside it is locked.
+        /// </summary>
+        static bool AlreadyRunning(string connectionString)
+        {
+            instanceLock = new FileStream(DatabasePath(connectionString) + ".lock", FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite);
+            try
+            {
+                instanceLock.Lock(0, 1);
+                return false;
+            }
+            catch (IOException)
+            {
+                return true;
+            }
+        }
+
+        /// <summary>
+        /// A relative data source is taken beside the program.
+        /// </summary>
+        static string DatabasePath(string connectionString)
+        {
+            string home = Path.GetDirectoryName(typeof(Program).Assembly.Location);
+            return Path.Combine(home, new SQLiteConnectionStringBuilder(connectionString).DataSource);
+        }
+
+        /// <summary>
+        /// Makes the database from schema.sql, which ships beside the program, when it is missing.
         /// </summary>
         internal static DBHelper OpenDatabase(string connectionString)
         {
-            string home = Path.GetDirectoryName(typeof(Program).Assembly.Location);
             SQLiteConnectionStringBuilder builder = new SQLiteConnectionStringBuilder(connectionString);
-            builder.DataSource = Path.Combine(home, builder.DataSource);
+            builder.DataSource = DatabasePath(connectionString);
             if (!File.Exists(builder.DataSource))
             {
                 using (SQLiteConnection cn = new SQLiteConnection(builder.ToString()))
                 {
                     cn.Open();
                     SQLiteCommand cmd = cn.CreateCommand();
-                    cmd.CommandText = File.ReadAllText(Path.Combine(home, "schema.sql"));
+                    cmd.CommandText = File.ReadAllText(Path.Combine(Path.GetDirectoryName(typeof(Program).Assembly.Location), "schema.sql"));
                     cmd.ExecuteNonQuery();
                 }
             }

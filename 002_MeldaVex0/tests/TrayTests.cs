@@ -97,3 +97,54 @@ public class TrayTests
         }
     }
 }
+
+public class SecondStartTests
+{
+    static string Flag(string db, string table)
+    {
+        using (SQLiteConnection cn = new SQLiteConnection("Data Source=" + db))
+        {
+            cn.Open();
+            return new SQLiteCommand("select * from " + table, cn).ExecuteScalar().ToString();
+        }
+    }
+
+    static bool WaitFor(System.Func<bool> condition)
+    {
+        System.DateTime end = System.DateTime.Now.AddSeconds(30);
+        while (!condition() && System.DateTime.Now < end)
+        {
+            System.Threading.Thread.Sleep(200);
+        }
+        return condition();
+    }
+
+    [Fact]
+    public void ASecondStartOfTheProgramHandsOverToTheRunningOneInTheTrayAndEnds()
+    {
+        string home = System.IO.Path.GetDirectoryName(typeof(Program).Assembly.Location);
+        string db = System.IO.Path.Combine(home, "MeldaVex.db");
+        System.IO.File.Delete(db);
+        Program.OpenDatabase("Data Source=MeldaVex.db");
+        using (SQLiteConnection cn = new SQLiteConnection("Data Source=" + db))
+        {
+            cn.Open();
+            SQLiteCommand cmd = new SQLiteCommand("update tbl_sys_startup set sys_startup=@v", cn);
+            cmd.Parameters.AddWithValue("@v", "1");
+            cmd.ExecuteNonQuery();
+        }
+        System.Diagnostics.Process first = System.Diagnostics.Process.Start(new System.Diagnostics.ProcessStartInfo("mono", "MeldaVex.exe") { WorkingDirectory = home, UseShellExecute = false });
+        try
+        {
+            // The first start took the start-up flag, so it sits hidden in the tray.
+            Assert.True(WaitFor(() => Flag(db, "tbl_sys_startup") != "1"));
+            Assert.Null(Program.Start("Data Source=MeldaVex.db"));
+            Assert.True(WaitFor(() => Flag(db, "tbl_DuplicateApp") == "0"));
+            Assert.False(first.HasExited);
+        }
+        finally
+        {
+            first.Kill();
+        }
+    }
+}
