@@ -33,15 +33,7 @@ namespace BackupDll
                     {
                         continue;
                     }
-                    string target = Path.Combine(lockFolder, entry.Name);
-                    if (entry is DirectoryInfo)
-                    {
-                        Directory.Move(entry.FullName, target);
-                    }
-                    else
-                    {
-                        File.Move(entry.FullName, target);
-                    }
+                    Move(entry, lockFolder);
                 }
                 File.WriteAllText(Path.Combine(passwordFolder, "p"), Encryption_decrypt.encryption(password));
                 return 0;
@@ -53,6 +45,22 @@ namespace BackupDll
             catch (System.UnauthorizedAccessException)
             {
                 return 1;
+            }
+        }
+
+        /// <summary>
+        /// Moves a file or folder into the folder, under its own name.
+        /// </summary>
+        internal static void Move(FileSystemInfo entry, string folder)
+        {
+            string target = Path.Combine(folder, entry.Name);
+            if (entry is DirectoryInfo)
+            {
+                Directory.Move(entry.FullName, target);
+            }
+            else
+            {
+                File.Move(entry.FullName, target);
             }
         }
     }

@@ -27,15 +27,7 @@ namespace BackupDll
                     {
                         continue;
                     }
-                    string target = Path.Combine(root, entry.Name);
-                    if (entry is DirectoryInfo)
-                    {
-                        Directory.Move(entry.FullName, target);
-                    }
-                    else
-                    {
-                        File.Move(entry.FullName, target);
-                    }
+                    Lock.Move(entry, root);
                 }
                 Directory.Delete(lockFolder, true);
                 return true;
