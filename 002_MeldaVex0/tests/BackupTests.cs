@@ -124,6 +124,11 @@ public class BackupTests
     {
         using (App app = new App())
         {
+            // The job's minute must still be the current one when the timer ticks below.
+            while (DateTime.Now.Second > 50)
+            {
+                System.Threading.Thread.Sleep(500);
+            }
             DateTime now = DateTime.Now;
             // A folder picked with the browse button comes with slashes under Mono.
             globals.db.AddIntoBackuptable(app.Folder("dated", "d.txt").Replace('\\', '/'), app.Folder("dst"), "", now.ToShortDateString(), Time(now), "Date");

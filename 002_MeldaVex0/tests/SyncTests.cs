@@ -130,6 +130,11 @@ public class SyncTests
     {
         using (App app = new App())
         {
+            // The job's minute must still be the current one when the timer ticks below.
+            while (DateTime.Now.Second > 50)
+            {
+                System.Threading.Thread.Sleep(500);
+            }
             DateTime now = DateTime.Now;
             globals.db.AddIntohottable(app.Folder("a", "a.txt"), app.Folder("b"), "", now.ToShortDateString(), Time(now), "Date", "UniDirection");
             globals.db.AddIntohottable(app.Folder("c", "c.txt"), app.Folder("d"), "3", now.ToShortDateString(), Time(now), "Day", "Bilateral");
