@@ -52,6 +52,9 @@ sealed class App : IDisposable
         Application.DoEvents();
     }
 
+    /// <summary>A time as the program stores it: H:mm.</summary>
+    public static string Time(DateTime t) => t.Minute < 10 ? t.Hour + ":0" + t.Minute : t.Hour + ":" + t.Minute;
+
     public T Get<T>(string name) => (T)typeof(Form1).GetField(name, All).GetValue(Form);
 
     /// <summary>Calls a handler of Form1 and returns the message texts it showed.</summary>

@@ -7,8 +7,6 @@ using Xunit;
 
 public class BackupTests
 {
-    static string Time(DateTime t) => t.Minute < 10 ? t.Hour + ":0" + t.Minute : t.Hour + ":" + t.Minute;
-
     /// <summary>Fills the backup screen and presses Add; returns the messages shown.</summary>
     static System.Collections.Generic.List<string> Add(App app, string source, string dest, string mode, DateTime? when = null)
     {
@@ -53,7 +51,7 @@ public class BackupTests
             app.Get<ComboBox>("cmbday").SelectedIndex = 2;
             DateTime earlier = DateTime.Today;
             Add(app, app.Folder("src"), app.Folder("dst"), "Day", earlier);
-            Assert.Equal(new[] { "Pending", tomorrow.ToShortDateString(), Time(tomorrow), "1", "Date" }, app.Row("dtgBackup", 0).Skip(2).Take(5));
+            Assert.Equal(new[] { "Pending", tomorrow.ToShortDateString(), App.Time(tomorrow), "1", "Date" }, app.Row("dtgBackup", 0).Skip(2).Take(5));
             Assert.Equal(new[] { "Pending", DateTime.Today.AddDays(3).ToShortDateString(), "0:00", "3", "Day" }, app.Row("dtgBackup", 1).Skip(2).Take(5));
         }
     }
@@ -131,8 +129,8 @@ public class BackupTests
             }
             DateTime now = DateTime.Now;
             // A folder picked with the browse button comes with slashes under Mono.
-            globals.db.AddIntoBackuptable(app.Folder("dated", "d.txt").Replace('\\', '/'), app.Folder("dst"), "", now.ToShortDateString(), Time(now), "Date");
-            globals.db.AddIntoBackuptable(app.Folder("daily", "e.txt"), app.Folder("dst"), "2", now.ToShortDateString(), Time(now), "Day");
+            globals.db.AddIntoBackuptable(app.Folder("dated", "d.txt").Replace('\\', '/'), app.Folder("dst"), "", now.ToShortDateString(), App.Time(now), "Date");
+            globals.db.AddIntoBackuptable(app.Folder("daily", "e.txt"), app.Folder("dst"), "2", now.ToShortDateString(), App.Time(now), "Day");
             app.Click("btnBackup_Click");
             typeof(Form1).GetMethod("bindBackupList", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(app.Form, null);
             app.Click("tmrAdvancebackup_Tick");

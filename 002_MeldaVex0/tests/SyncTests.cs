@@ -8,8 +8,6 @@ using Xunit;
 
 public class SyncTests
 {
-    static string Time(DateTime t) => t.Minute < 10 ? t.Hour + ":0" + t.Minute : t.Hour + ":" + t.Minute;
-
     /// <summary>Fills the hot-sync screen and presses Add; returns the messages shown.</summary>
     static List<string> Add(App app, string source, string dest, string mode, bool bothWays, DateTime? when = null)
     {
@@ -42,7 +40,7 @@ public class SyncTests
             app.Get<ComboBox>("cmbHotSync").SelectedIndex = 6;
             Add(app, app.Folder("a"), app.Folder("b"), "Day", false, DateTime.Today);
             Assert.Equal(new[] { app.Folder("a"), app.Folder("b"), "UniDirection", "Pending", "", "", "1", "Manual", "1" }, app.Row("dtgHotSync", 0));
-            Assert.Equal(new[] { "Bilateral", "Pending", tomorrow.ToShortDateString(), Time(tomorrow), "1", "Date" }, app.Row("dtgHotSync", 1).Skip(2).Take(6));
+            Assert.Equal(new[] { "Bilateral", "Pending", tomorrow.ToShortDateString(), App.Time(tomorrow), "1", "Date" }, app.Row("dtgHotSync", 1).Skip(2).Take(6));
             Assert.Equal(new[] { "UniDirection", "Pending", DateTime.Today.AddDays(7).ToShortDateString(), "0:00", "7", "Day" }, app.Row("dtgHotSync", 2).Skip(2).Take(6));
         }
     }
@@ -136,8 +134,8 @@ public class SyncTests
                 System.Threading.Thread.Sleep(500);
             }
             DateTime now = DateTime.Now;
-            globals.db.AddIntohottable(app.Folder("a", "a.txt"), app.Folder("b"), "", now.ToShortDateString(), Time(now), "Date", "UniDirection");
-            globals.db.AddIntohottable(app.Folder("c", "c.txt"), app.Folder("d"), "3", now.ToShortDateString(), Time(now), "Day", "Bilateral");
+            globals.db.AddIntohottable(app.Folder("a", "a.txt"), app.Folder("b"), "", now.ToShortDateString(), App.Time(now), "Date", "UniDirection");
+            globals.db.AddIntohottable(app.Folder("c", "c.txt"), app.Folder("d"), "3", now.ToShortDateString(), App.Time(now), "Day", "Bilateral");
             typeof(Form1).GetMethod("bindhotsyncList", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(app.Form, null);
             app.Click("tnrHotSync_Tick");
             Assert.True(app.WaitFor(() => app.Row("dtgHotSync", 0)[3] == "Successful" && app.Row("dtgHotSync", 1)[3] == "Successful"));
