@@ -58,10 +58,13 @@ sealed class App : IDisposable
     public T Get<T>(string name) => (T)typeof(Form1).GetField(name, All).GetValue(Form);
 
     /// <summary>Calls a handler of Form1 and returns the message texts it showed.</summary>
-    public List<string> Click(string handler)
+    public List<string> Click(string handler) => Call(handler, null, EventArgs.Empty);
+
+    /// <summary>Calls a method of Form1 with the arguments given and returns the message texts it showed.</summary>
+    public List<string> Call(string method, params object[] arguments)
     {
         int before = Messages.Count;
-        typeof(Form1).GetMethod(handler, All).Invoke(Form, new object[] { null, EventArgs.Empty });
+        typeof(Form1).GetMethod(method, All).Invoke(Form, arguments);
         Application.DoEvents();
         return Messages.Skip(before).ToList();
     }
@@ -70,7 +73,7 @@ sealed class App : IDisposable
     public string Text(string key) => Form.resources1.GetString(key);
 
     /// <summary>Pumps the window's messages until the condition holds, for work done on other threads.</summary>
-    public bool WaitFor(Func<bool> condition)
+    public static bool WaitFor(Func<bool> condition)
     {
         DateTime end = DateTime.Now.AddSeconds(20);
         while (!condition() && DateTime.Now < end)

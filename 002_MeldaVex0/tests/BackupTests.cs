@@ -96,7 +96,7 @@ public class BackupTests
             Add(app, source, app.Folder("dst"), "Manual");
             app.Select("dtgBackup", 0);
             app.Click("CmdBack_Click");
-            Assert.True(app.WaitFor(() => app.Get<DataGridView>("dtgBackup").Rows.Count == 0));
+            Assert.True(App.WaitFor(() => app.Get<DataGridView>("dtgBackup").Rows.Count == 0));
             Assert.Equal("a.txt", File.ReadAllText(Path.Combine(app.Dir, "dst", "photos", "a.txt")));
             Assert.Equal("b.txt", File.ReadAllText(Path.Combine(app.Dir, "dst", "photos", "sub", "b.txt")));
         }
@@ -112,7 +112,7 @@ public class BackupTests
             Directory.Delete(Path.Combine(app.Dir, "gone"));
             app.Select("dtgBackup", 0);
             app.Click("CmdBack_Click");
-            Assert.True(app.WaitFor(() => app.Row("dtgBackup", 0)[2] == "Failed"));
+            Assert.True(App.WaitFor(() => app.Row("dtgBackup", 0)[2] == "Failed"));
             Assert.Equal(app.Text("S0031") + "Source Not Found", app.Get<NotifyIcon>("NotifyIcon1").BalloonTipText);
         }
     }
@@ -132,9 +132,9 @@ public class BackupTests
             globals.db.AddIntoBackuptable(app.Folder("dated", "d.txt").Replace('\\', '/'), app.Folder("dst"), "", now.ToShortDateString(), App.Time(now), "Date");
             globals.db.AddIntoBackuptable(app.Folder("daily", "e.txt"), app.Folder("dst"), "2", now.ToShortDateString(), App.Time(now), "Day");
             app.Click("btnBackup_Click");
-            typeof(Form1).GetMethod("bindBackupList", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(app.Form, null);
+            app.Call("bindBackupList");
             app.Click("tmrAdvancebackup_Tick");
-            Assert.True(app.WaitFor(() => app.Row("dtgBackup", 0)[2] == "Successful" && app.Row("dtgBackup", 1)[2] == "Successful"));
+            Assert.True(App.WaitFor(() => app.Row("dtgBackup", 0)[2] == "Successful" && app.Row("dtgBackup", 1)[2] == "Successful"));
             Assert.Equal(now.Date.AddDays(2).ToShortDateString(), app.Row("dtgBackup", 1)[3]);
             Assert.True(File.Exists(Path.Combine(app.Dir, "dst", "dated", "d.txt")));
             Assert.True(File.Exists(Path.Combine(app.Dir, "dst", "daily", "e.txt")));

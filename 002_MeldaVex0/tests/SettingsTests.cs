@@ -100,7 +100,7 @@ public class SettingsTests
         using (App app = new App())
         {
             app.Click("btnHelp_Click");
-            Assert.True(app.WaitFor(() => File.Exists(viewer + ".opened")));
+            Assert.True(App.WaitFor(() => File.Exists(viewer + ".opened")));
             Assert.EndsWith("MeldaVex_Eng.chm", File.ReadAllText(viewer + ".opened").Trim());
         }
     }

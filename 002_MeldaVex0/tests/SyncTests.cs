@@ -78,7 +78,7 @@ public class SyncTests
         Add(app, app.Folder("a"), app.Folder("b"), "Manual", bothWays);
         app.Select("dtgHotSync", 0);
         app.Click("btnSynchronisation_Click");
-        Assert.True(app.WaitFor(() => app.Get<DataGridView>("dtgHotSync").Rows.Count == 0));
+        Assert.True(App.WaitFor(() => app.Get<DataGridView>("dtgHotSync").Rows.Count == 0));
     }
 
     /// <summary>Source a holds new.txt, changed.txt (newer) and sub/deep.txt; destination b holds changed.txt (older) and only.txt.</summary>
@@ -136,9 +136,9 @@ public class SyncTests
             DateTime now = DateTime.Now;
             globals.db.AddIntohottable(app.Folder("a", "a.txt"), app.Folder("b"), "", now.ToShortDateString(), App.Time(now), "Date", "UniDirection");
             globals.db.AddIntohottable(app.Folder("c", "c.txt"), app.Folder("d"), "3", now.ToShortDateString(), App.Time(now), "Day", "Bilateral");
-            typeof(Form1).GetMethod("bindhotsyncList", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(app.Form, null);
+            app.Call("bindhotsyncList");
             app.Click("tnrHotSync_Tick");
-            Assert.True(app.WaitFor(() => app.Row("dtgHotSync", 0)[3] == "Successful" && app.Row("dtgHotSync", 1)[3] == "Successful"));
+            Assert.True(App.WaitFor(() => app.Row("dtgHotSync", 0)[3] == "Successful" && app.Row("dtgHotSync", 1)[3] == "Successful"));
             Assert.Equal(now.Date.AddDays(3).ToShortDateString(), app.Row("dtgHotSync", 1)[4]);
             Assert.True(File.Exists(Path.Combine(app.Dir, "b", "a.txt")));
             Assert.True(File.Exists(Path.Combine(app.Dir, "d", "c.txt")));

@@ -13,8 +13,7 @@ public class TrayTests
             app.Form.Close();
             Assert.False(app.Form.IsDisposed);
             Assert.False(app.Form.Visible);
-            typeof(Form1).GetMethod("NotifyIcon1_MouseDoubleClick", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
-                .Invoke(app.Form, new object[] { null, new MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0) });
+            app.Call("NotifyIcon1_MouseDoubleClick", null, new MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0));
             Assert.True(app.Form.Visible);
             Assert.Equal(FormWindowState.Normal, app.Form.WindowState);
             app.Form.Close();
@@ -31,7 +30,7 @@ public class TrayTests
         {
             globals.db.AddIntoBackuptable("\\a", "\\b", "1", "", "", "Manual");
             app.Click("btnBackup_Click");
-            typeof(Form1).GetMethod("bindBackupList", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(app.Form, null);
+            app.Call("bindBackupList");
             app.Answer = DialogResult.No;
             Assert.Equal(new[] { app.Text("S0034") }, app.Click("mnuExit_Click"));
             Assert.False(app.Form.Visible);
@@ -87,12 +86,11 @@ public class TrayTests
     {
         using (App app = new App())
         {
-            var closing = typeof(Form1).GetMethod("Form1_FormClosing", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic);
             FormClosingEventArgs user = new FormClosingEventArgs(CloseReason.UserClosing, false);
-            closing.Invoke(app.Form, new object[] { null, user });
+            app.Call("Form1_FormClosing", null, user);
             Assert.True(user.Cancel);
             FormClosingEventArgs exit = new FormClosingEventArgs(CloseReason.ApplicationExitCall, false);
-            closing.Invoke(app.Form, new object[] { null, exit });
+            app.Call("Form1_FormClosing", null, exit);
             Assert.False(exit.Cancel);
         }
     }
@@ -107,16 +105,6 @@ public class SecondStartTests
             cn.Open();
             return new SQLiteCommand("select * from " + table, cn).ExecuteScalar().ToString();
         }
-    }
-
-    static bool WaitFor(System.Func<bool> condition)
-    {
-        System.DateTime end = System.DateTime.Now.AddSeconds(30);
-        while (!condition() && System.DateTime.Now < end)
-        {
-            System.Threading.Thread.Sleep(200);
-        }
-        return condition();
     }
 
     [Fact]
@@ -137,9 +125,9 @@ public class SecondStartTests
         try
         {
             // The first start took the start-up flag, so it sits hidden in the tray.
-            Assert.True(WaitFor(() => Flag(db, "tbl_sys_startup") != "1"));
+            Assert.True(App.WaitFor(() => Flag(db, "tbl_sys_startup") != "1"));
             Assert.Null(Program.Start("Data Source=MeldaVex.db"));
-            Assert.True(WaitFor(() => Flag(db, "tbl_DuplicateApp") == "0"));
+            Assert.True(App.WaitFor(() => Flag(db, "tbl_DuplicateApp") == "0"));
             Assert.False(first.HasExited);
         }
         finally
