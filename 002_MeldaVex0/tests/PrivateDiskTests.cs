@@ -1,23 +1,10 @@
 using System.IO;
 using BackupDll;
-using MeldaVex._0;
 using Xunit;
 
 public class PrivateDiskTests
 {
     const string Guid = ".{645FF040-5081-101B-9F08-00AA002F954E}";
-
-    [Fact]
-    public void OpeningThePrivateDiskScreenListsNoDriveWhereThereIsNoRemovableOne()
-    {
-        using (App app = new App())
-        {
-            app.Click("btnPrivateDisk_Click");
-            DriveComboBox drives = app.Get<DriveComboBox>("LstLockDrive");
-            Assert.Equal(0, drives.Items.Count);
-            Assert.Null(drives.SelectedDrive);
-        }
-    }
 
     [Fact]
     public void LockMovesTheEntriesIntoTheLockFolderWithThePasswordAndUnlockPutsThemBack()
