@@ -8,18 +8,49 @@ namespace MeldaVex._0
 {
     public class ImageComboItem
     {
+        string _text;
+        int _imageIndex;
+        bool _mark;
+        Color _foreColor;
+        string _itemValue;
+
         public ImageComboItem(string text, int imageIndex, bool mark)
         {
             Text = text;
             ImageIndex = imageIndex;
             Mark = mark;
+            ForeColor = Color.FromKnownColor(KnownColor.Transparent);
         }
 
-        public string Text { get; set; }
-        public int ImageIndex { get; set; }
-        public bool Mark { get; set; }
-        public Color ForeColor { get; set; } = Color.FromKnownColor(KnownColor.Transparent);
-        public string ItemValue { get; set; }
+        public string Text
+        {
+            set { _text = value; }
+            get { return _text; }
+        }
+
+        public int ImageIndex
+        {
+            set { _imageIndex = value; }
+            get { return _imageIndex; }
+        }
+
+        public bool Mark
+        {
+            set { _mark = value; }
+            get { return _mark; }
+        }
+
+        public Color ForeColor
+        {
+            set { _foreColor = value; }
+            get { return _foreColor; }
+        }
+
+        public string ItemValue
+        {
+            set { _itemValue = value; }
+            get { return _itemValue; }
+        }
 
         public override string ToString()
         {

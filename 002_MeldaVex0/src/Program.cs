@@ -46,9 +46,17 @@ namespace MeldaVex._0
             if (startHidden)
             {
                 form.WindowState = FormWindowState.Minimized;
-                form.Shown += (sender, e) => form.Visible = false;
+                form.Shown += new EventHandler(HideInTray);
             }
             return form;
+        }
+
+        /// <summary>
+        /// A start with the start-up flag set shows the window hidden in the tray.
+        /// </summary>
+        static void HideInTray(object sender, EventArgs e)
+        {
+            ((Form)sender).Visible = false;
         }
 
         /// <summary>

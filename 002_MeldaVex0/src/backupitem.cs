@@ -316,7 +316,7 @@ namespace MeldaVex._0
                     // example, C:\Data\Photos with E:\Backup gives "E:\Backup" + "\" + "\Photos". A
                     // source with no separator makes LastIndexOfAny return -1, Substring throws, and
                     // the catch reports BakupERROR.
-                    destinationPath = DestinationPath + "\\" + SourcePath.Substring(SourcePath.LastIndexOfAny(new[] { '\\', '/' }), SourcePath.Length - SourcePath.LastIndexOfAny(new[] { '\\', '/' }));
+                    destinationPath = DestinationPath + "\\" + SourcePath.Substring(SourcePath.LastIndexOfAny(new char[] { '\\', '/' }), SourcePath.Length - SourcePath.LastIndexOfAny(new char[] { '\\', '/' }));
                    
                     if (!Directory.Exists(destinationPath))
                     {
@@ -416,7 +416,7 @@ namespace MeldaVex._0
 
                     string destinationPath = null;
 
-                    destinationPath = DestinationPath + "\\" + SourcePath.Substring(SourcePath.LastIndexOfAny(new[] { '\\', '/' }), SourcePath.Length - SourcePath.LastIndexOfAny(new[] { '\\', '/' }));
+                    destinationPath = DestinationPath + "\\" + SourcePath.Substring(SourcePath.LastIndexOfAny(new char[] { '\\', '/' }), SourcePath.Length - SourcePath.LastIndexOfAny(new char[] { '\\', '/' }));
 
                     if (!Directory.Exists(destinationPath))
                     {

@@ -489,7 +489,7 @@ namespace MeldaVex._0
             {
                 // The name is taken after the last separator, backslash or slash, so Src must not
                 // end with one.
-                var sourceSplit1 = Src.Substring(Src.LastIndexOfAny(new[] { '\\', '/' }) + 1, Src.Length - Src.LastIndexOfAny(new[] { '\\', '/' }) - 1);
+                var sourceSplit1 = Src.Substring(Src.LastIndexOfAny(new char[] { '\\', '/' }) + 1, Src.Length - Src.LastIndexOfAny(new char[] { '\\', '/' }) - 1);
                 Dst = (Dst + Path.DirectorySeparatorChar);
                 Dst = Dst + sourceSplit1 + Path.DirectorySeparatorChar;
             }

@@ -18,8 +18,15 @@ namespace MeldaVex._0
             MinimizeBox = false;
             TopMost = true;
             ClientSize = new Size(360, 120);
-            Label label = new Label { Text = message, Location = new Point(12, 12), Size = new Size(336, 60) };
-            Button ok = new Button { Text = "OK", DialogResult = DialogResult.OK, Location = new Point(142, 82), Size = new Size(75, 26) };
+            Label label = new Label();
+            label.Text = message;
+            label.Location = new Point(12, 12);
+            label.Size = new Size(336, 60);
+            Button ok = new Button();
+            ok.Text = "OK";
+            ok.DialogResult = DialogResult.OK;
+            ok.Location = new Point(142, 82);
+            ok.Size = new Size(75, 26);
             Controls.Add(label);
             Controls.Add(ok);
             AcceptButton = ok;

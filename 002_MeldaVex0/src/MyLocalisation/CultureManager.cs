@@ -17,6 +17,7 @@ namespace MyLocalisation
     public class CultureManager : Component
     {
         private static readonly List<CultureManager> managers = new List<CultureManager>();
+        private Control _managedControl;
 
         public CultureManager(IContainer container)
         {
@@ -24,7 +25,11 @@ namespace MyLocalisation
             managers.Add(this);
         }
 
-        public Control ManagedControl { get; set; }
+        public Control ManagedControl
+        {
+            set { _managedControl = value; }
+            get { return _managedControl; }
+        }
 
         public static CultureInfo ApplicationUICulture
         {
@@ -72,7 +77,10 @@ namespace MyLocalisation
                 string tip = resources.GetString(control.Name + ".ToolTip");
                 if (tip != null)
                 {
-                    toolTips.ForEach(toolTip => toolTip.SetToolTip(control, tip));
+                    foreach (ToolTip toolTip in toolTips)
+                    {
+                        toolTip.SetToolTip(control, tip);
+                    }
                 }
             }
         }
