@@ -5,8 +5,8 @@ Imports Microsoft.Win32
 ''' Installer hooks that manage processes and the startup entry, each override calling the base
 ''' class first. Commit registers BackUpStartUp.exe under the current user's Run key, ends any
 ''' running "SyncQuick Installer" process, and then launches MeldaVex.exe from the target
-''' folder. Rollback ends the same setup process, and Uninstall ends the running MeldaVex
-''' and BackUpStartUp processes. Each registry write and kill has its own Try that swallows errors,
+''' folder. Rollback ends the same setup process, and Uninstall removes that Run entry and ends the
+''' running MeldaVex and BackUpStartUp processes. Each registry write and kill has its own Try that swallows errors,
 ''' so a failure there does not skip the steps after it.
 ''' </summary>
 <System.ComponentModel.RunInstaller(True)> Public Class MyCustomInstaller
@@ -116,6 +116,16 @@ Imports Microsoft.Win32
     End Sub
 
     Public Overrides Sub Uninstall(ByVal savedState As System.Collections.IDictionary)
+        MyBase.Uninstall(savedState)
+
+        Try
+            Dim AppSub As RegistryKey
+            AppSub = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+            AppSub.DeleteValue("MeldaVex", False)
+            AppSub.Close()
+        Catch ex As Exception
+
+        End Try
         Dim BackupProgress() As System.Diagnostics.Process
         Dim BackupProcess As System.Diagnostics.Process
         Dim StartUpProgress() As System.Diagnostics.Process
