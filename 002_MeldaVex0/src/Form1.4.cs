@@ -84,7 +84,8 @@ namespace MeldaVex._0
                     Console.WriteLine("Drive {0}", d.Name);
                     Console.WriteLine("  File type: {0}", d.DriveType);
 
-                    if (d.Name.ToUpper() == mydrive.ToUpper())
+                    // DriveInfo names the drive with its colon and backslash, such as "E:\".
+                    if (d.Name.ToUpper() == mydrive.ToUpper() + ":\\")
                     {
                         if ((d.DriveType == DriveType.CDRom))
                         {
