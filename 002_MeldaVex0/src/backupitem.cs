@@ -1,6 +1,6 @@
 /*
- * Holds one backup job and runs it on a background thread. The job copies a folder tree, or in
- * manualBackup a single file, and reports through delegateUpdateStatus. Startbackup and
+ * Holds one backup job and runs it on a background thread. The job copies a folder tree or a
+ * single file, and reports through delegateUpdateStatus. Startbackup and
  * StartManualbackup record the start time and launch Backup or manualBackup on a thread named "tr"
  * plus the id. StopBackup aborts that thread, so a start call must come first. Each run first
  * totals the source into size, then copies through CopyDirectory and FileCopy, which add to
@@ -362,8 +362,8 @@ namespace MeldaVex._0
 
         /// <summary>
         /// Scheduled run. It checks and sizes the source, makes sure DestinationPath exists, then
-        /// copies the tree into DestinationPath plus the source's last path segment. The path is
-        /// built the same way as in manualBackup.
+        /// copies the tree, or the single file, into DestinationPath plus the source's last path
+        /// segment. The folder's path is built the same way as in manualBackup.
         /// </summary>
         public void Backup()
         {
@@ -412,6 +412,15 @@ namespace MeldaVex._0
                 if (!Directory.Exists(DestinationPath))
                 {
                     Directory.CreateDirectory(DestinationPath);
+                }
+
+                // A file source is copied under its own name into DestinationPath.
+                if (File.Exists(SourcePath))
+                {
+                    delegateUpdateStatus(this, BackupStatus.TRANSFERRING, "");
+                    FileCopy(SourcePath, DestinationPath + "\\" + sourceName);
+                    delegateUpdateStatus(this, BackupStatus.COMPLETE, "");
+                    return;
                 }
 
                     string destinationPath = null;
