@@ -891,9 +891,9 @@ namespace MeldaVex._0
                             DirectoryInfo dst_dir_info = (DirectoryInfo)de.Value;
                             if (dst_dir_info.Exists)
                             {
-                                // The trailing separator makes CopyDir2 use newscrpath itself as
-                                // the target instead of adding the folder's name.
-                                this.CopyDir2(dst_dir_info.FullName, newscrpath + "\\");
+                                // As in sync1, CopyDir2 appends the folder's own name to
+                                // newscrpath, so the folder comes back as a folder.
+                                this.CopyDir2(dst_dir_info.FullName, newscrpath);
 
                             }
                         }
