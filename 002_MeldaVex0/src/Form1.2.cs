@@ -338,6 +338,9 @@ namespace MeldaVex._0
             tmrAdvancebackup.Enabled = true;
             tnrHotSync.Interval = second * 1000;
             tnrHotSync.Enabled = true;
+            // The first ticks still start the rows due in the minute the program starts in.
+            backupTickedTo = DateTime.Now.AddMinutes(-1);
+            hotSyncTickedTo = backupTickedTo;
             // Calls both radio handlers once with null sender and arguments, so their logic
             // applies to the radio states as loaded.
             radAssignBackupDate_CheckedChanged(null, null);

@@ -629,6 +629,10 @@ namespace MeldaVex._0
                 // checks every row of table 0 in dsTask once.
                 tmrAdvancebackup.Interval = 60000;
                 int count = 0;
+                // Each tick takes the rows that fell due since the tick before it, so a tick that
+                // comes late, or a minute that passes without one, still starts a row, and only once.
+                DateTime tickedFrom = backupTickedTo;
+                backupTickedTo = DateTime.Now;
 
                 if (dsTask.Tables.Count > 0)
                 {
@@ -636,31 +640,11 @@ namespace MeldaVex._0
                     {
                         for (count = 0; count <= dsTask.Tables[0].Rows.Count - 1; count++)
                         {
-                            // Builds the current time as "H:mm" from a new DateTimePicker's value:
-                            // hours are not padded and minutes are padded to two digits, so 9:05
-                            // gives "9:05" and 14:30 gives "14:30". Stored times in column 5 must
-                            // use exactly this form to match.
-                            DateTimePicker mytimer = new DateTimePicker();
-                            String currenttime;
-                            currenttime = mytimer.Value.TimeOfDay.Minutes.ToString();
-
-                            if ((Convert.ToInt32(currenttime) >= 10))
-                            {
-                                currenttime = mytimer.Value.TimeOfDay.Hours.ToString() + ":" + mytimer.Value.TimeOfDay.Minutes.ToString();
-                            }
-                            else
-                            {
-                                currenttime = mytimer.Value.TimeOfDay.Hours.ToString() + ":0" + mytimer.Value.TimeOfDay.Minutes.ToString();
-                            }
-                            mytimer.Dispose();
-                            // A row starts only when column 4 equals today's short date string and
-                            // column 5 equals the current minute. Because the match is exact and
-                            // the timer ticks about once a minute, a row whose minute passes
-                            // without a tick does not start.
-                            if ((System.DateTime.Now.ToShortDateString() == dsTask.Tables[0].Rows[count].ItemArray[4].ToString()))
+                            // Manual rows have no date.
+                            if ((dsTask.Tables[0].Rows[count].ItemArray[4].ToString() != ""))
                             {
                                 //Start backup
-                                if (dsTask.Tables[0].Rows[count].ItemArray[5].ToString() == currenttime)
+                                if (IsDue(dsTask.Tables[0].Rows[count], tickedFrom, backupTickedTo))
                                 {
                                     // The scheduled item is built from the whole row, with
                                     // UpdateProgress already attached by CreateBackupItem, and is
@@ -683,6 +667,16 @@ namespace MeldaVex._0
             }
 
 
+        }
+
+        /// <summary>
+        /// True when the row's date (column 4) at its "H:mm" time (column 5) lies after from and
+        /// not after to.
+        /// </summary>
+        private bool IsDue(DataRow dr, DateTime from, DateTime to)
+        {
+            DateTime due = Convert.ToDateTime(dr[4].ToString()).Add(Convert.ToDateTime(dr[5].ToString()).TimeOfDay);
+            return (due > from) & (due <= to);
         }
 
         /// <summary>
@@ -787,10 +781,12 @@ namespace MeldaVex._0
             try
             {
                 // Works like tmrAdvancebackup_Tick but over dshotsync. It uses the same one-minute
-                // interval, the same "H:mm" time string and the same date and time columns 4 and
-                // 5, and builds its items through CreatehotSyncItem.
+                // interval, the same due rule over the date and time columns 4 and 5, and builds
+                // its items through CreatehotSyncItem.
                 tnrHotSync.Interval = 60000;
                 int count;
+                DateTime tickedFrom = hotSyncTickedTo;
+                hotSyncTickedTo = DateTime.Now;
 
                 if (dshotsync.Tables.Count > 0)
                 {
@@ -799,23 +795,10 @@ namespace MeldaVex._0
                         count = 0;
                         for (count = 0; count <= dshotsync.Tables[0].Rows.Count - 1; count++)
                         {
-                            DateTimePicker mytimer = new DateTimePicker();
-                            String currenttime;
-                            currenttime = mytimer.Value.TimeOfDay.Minutes.ToString();
-
-                            if ((Convert.ToInt32(currenttime) >= 10))
-                            {
-                                currenttime = mytimer.Value.TimeOfDay.Hours.ToString() + ":" + mytimer.Value.TimeOfDay.Minutes.ToString();
-                            }
-                            else
-                            {
-                                currenttime = mytimer.Value.TimeOfDay.Hours.ToString() + ":0" + mytimer.Value.TimeOfDay.Minutes.ToString();
-                            }
-                            mytimer.Dispose();
-                            if ((System.DateTime.Now.ToShortDateString() == dshotsync.Tables[0].Rows[count].ItemArray[4].ToString()))
+                            if ((dshotsync.Tables[0].Rows[count].ItemArray[4].ToString() != ""))
                             {
                                 //Start backup
-                                if (dshotsync.Tables[0].Rows[count].ItemArray[5].ToString() == currenttime)
+                                if (IsDue(dshotsync.Tables[0].Rows[count], tickedFrom, hotSyncTickedTo))
                                 {
                                     hotSync backup = CreatehotSyncItem(dshotsync.Tables[0].Rows[count]);
 

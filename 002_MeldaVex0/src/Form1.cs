@@ -172,6 +172,12 @@ namespace MeldaVex._0
 		private string autoshut_min;
 		private int timestart;
 		/// <summary>
+		/// When each schedule timer last looked at its rows; a row falls due on the first tick after
+		/// its date and time.
+		/// </summary>
+		private System.DateTime backupTickedTo;
+		private System.DateTime hotSyncTickedTo;
+		/// <summary>
 		/// This is the same type as the one on the next line. System.Data is imported, so the full
 		/// name changes nothing.
 		/// </summary>

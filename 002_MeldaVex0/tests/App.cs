@@ -57,6 +57,8 @@ sealed class App : IDisposable
 
     public T Get<T>(string name) => (T)typeof(Form1).GetField(name, All).GetValue(Form);
 
+    public void Set(string name, object value) => typeof(Form1).GetField(name, All).SetValue(Form, value);
+
     /// <summary>Calls a handler of Form1 and returns the message texts it showed.</summary>
     public List<string> Click(string handler) => Call(handler, null, EventArgs.Empty);
 

@@ -128,16 +128,24 @@ public class BackupTests
                 System.Threading.Thread.Sleep(500);
             }
             DateTime now = DateTime.Now;
+            DateTime missed = now.AddMinutes(-2);
             // A folder picked with the browse button comes with slashes under Mono.
             globals.db.AddIntoBackuptable(app.Folder("dated", "d.txt").Replace('\\', '/'), app.Folder("dst"), "", now.ToShortDateString(), App.Time(now), "Date");
             globals.db.AddIntoBackuptable(app.Folder("daily", "e.txt"), app.Folder("dst"), "2", now.ToShortDateString(), App.Time(now), "Day");
+            app.Folder("single", "f.txt");
+            globals.db.AddIntoBackuptable(Path.Combine(app.Dir, "single", "f.txt"), app.Folder("dst"), "", now.ToShortDateString(), App.Time(now), "Date");
+            // The tick before this one came three minutes ago, so the minute of this job passed without one.
+            app.Set("backupTickedTo", now.AddMinutes(-3));
+            globals.db.AddIntoBackuptable(app.Folder("late", "l.txt"), app.Folder("dst"), "", missed.ToShortDateString(), App.Time(missed), "Date");
             app.Click("btnBackup_Click");
             app.Call("bindBackupList");
             app.Click("tmrAdvancebackup_Tick");
-            Assert.True(App.WaitFor(() => app.Row("dtgBackup", 0)[2] == "Successful" && app.Row("dtgBackup", 1)[2] == "Successful"));
+            Assert.True(App.WaitFor(() => Enumerable.Range(0, 4).All(i => app.Row("dtgBackup", i)[2] == "Successful")));
             Assert.Equal(now.Date.AddDays(2).ToShortDateString(), app.Row("dtgBackup", 1)[3]);
             Assert.True(File.Exists(Path.Combine(app.Dir, "dst", "dated", "d.txt")));
             Assert.True(File.Exists(Path.Combine(app.Dir, "dst", "daily", "e.txt")));
+            Assert.Equal("f.txt", File.ReadAllText(Path.Combine(app.Dir, "dst", "f.txt")));
+            Assert.True(File.Exists(Path.Combine(app.Dir, "dst", "late", "l.txt")));
         }
     }
 

@@ -136,12 +136,17 @@ public class SyncTests
             DateTime now = DateTime.Now;
             globals.db.AddIntohottable(app.Folder("a", "a.txt"), app.Folder("b"), "", now.ToShortDateString(), App.Time(now), "Date", "UniDirection");
             globals.db.AddIntohottable(app.Folder("c", "c.txt"), app.Folder("d"), "3", now.ToShortDateString(), App.Time(now), "Day", "Bilateral");
+            // The tick before this one came three minutes ago, so the minute of this job passed without one.
+            app.Set("hotSyncTickedTo", now.AddMinutes(-3));
+            DateTime missed = now.AddMinutes(-2);
+            globals.db.AddIntohottable(app.Folder("e", "e.txt"), app.Folder("f"), "", missed.ToShortDateString(), App.Time(missed), "Date", "UniDirection");
             app.Call("bindhotsyncList");
             app.Click("tnrHotSync_Tick");
-            Assert.True(App.WaitFor(() => app.Row("dtgHotSync", 0)[3] == "Successful" && app.Row("dtgHotSync", 1)[3] == "Successful"));
+            Assert.True(App.WaitFor(() => Enumerable.Range(0, 3).All(i => app.Row("dtgHotSync", i)[3] == "Successful")));
             Assert.Equal(now.Date.AddDays(3).ToShortDateString(), app.Row("dtgHotSync", 1)[4]);
             Assert.True(File.Exists(Path.Combine(app.Dir, "b", "a.txt")));
             Assert.True(File.Exists(Path.Combine(app.Dir, "d", "c.txt")));
+            Assert.True(File.Exists(Path.Combine(app.Dir, "f", "e.txt")));
         }
     }
 }
