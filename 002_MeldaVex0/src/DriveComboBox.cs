@@ -44,10 +44,11 @@ namespace MeldaVex._0
 
         public void BuildDriveList()
         {
-            // Clearing both lists lets a repeat call rebuild the entries instead of appending to
-            // them.
+            // Clearing the lists and the icons lets a repeat call rebuild the entries instead of
+            // appending to them.
             Items.Clear();
             dev.Clear();
+            ImageList.Images.Clear();
             ShellAPI.SHFILEINFO shinfo = new ShellAPI.SHFILEINFO();
             ShellAPI.SHGFI flags = ShellAPI.SHGFI.SHGFI_ICON | ShellAPI.SHGFI.SHGFI_DISPLAYNAME | ShellAPI.SHGFI.SHGFI_SYSICONINDEX | ShellAPI.SHGFI.SHGFI_SMALLICON;
             // Maps a shell system icon index to that icon's position in ImageList. Drives that
@@ -100,7 +101,10 @@ namespace MeldaVex._0
                         iconindex = shellIcons.Count - 1;
                     }
                     else
+                    {
                         iconindex = Convert.ToInt32(shellIcons[shinfo.iIcon]);
+                        User32API.DestroyIcon(shinfo.hIcon);
+                    }
 
 
 
