@@ -93,6 +93,8 @@ namespace MeldaVex._0
                 // window messages that pass through WndProc.
                 retHandle = Win32.RegisterDeviceNotification(this.Handle, devBroadcastDeviceInterfaceBuffer, 0);
                 Marshal.PtrToStructure(devBroadcastDeviceInterfaceBuffer, DevBdi);
+                // Windows keeps its own copy of the filter, so the block is freed here.
+                Marshal.FreeHGlobal(devBroadcastDeviceInterfaceBuffer);
                 
                 int result = retHandle.ToInt32();
                 // A zero handle means registration failed. The error number is shown, but the form
