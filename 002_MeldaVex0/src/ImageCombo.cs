@@ -33,7 +33,7 @@ namespace MeldaVex._0
          // Index -1 means no item is being drawn, only the edit area. The control's Text is drawn
          // there with the same indent, so it lines up with item text.
          if (e.Index < 0)
-            e.Graphics.DrawString(Text, e.Font, new SolidBrush(e.ForeColor), e.Bounds.Left + imgs.ImageSize.Width, e.Bounds.Top);
+            using (SolidBrush brush = new SolidBrush(e.ForeColor)) e.Graphics.DrawString(Text, e.Font, brush, e.Bounds.Left + imgs.ImageSize.Width, e.Bounds.Top);
          else
          {
             if (Items[e.Index].GetType() == typeof(ImageComboItem))
@@ -50,14 +50,16 @@ namespace MeldaVex._0
                   if (item.ImageIndex != -1)
                   {
                      ImageList.Draw(e.Graphics, e.Bounds.Left, e.Bounds.Top, item.ImageIndex);
-                     e.Graphics.DrawString(item.Text, font, new SolidBrush(color), e.Bounds.Left + imgs.ImageSize.Width, e.Bounds.Top);
+                     using (SolidBrush brush = new SolidBrush(color)) e.Graphics.DrawString(item.Text, font, brush, e.Bounds.Left + imgs.ImageSize.Width, e.Bounds.Top);
                   }
                   else
-                     e.Graphics.DrawString(item.Text, font, new SolidBrush(color), e.Bounds.Left + imgs.ImageSize.Width, e.Bounds.Top);
+                     using (SolidBrush brush = new SolidBrush(color)) e.Graphics.DrawString(item.Text, font, brush, e.Bounds.Left + imgs.ImageSize.Width, e.Bounds.Top);
+                  // The bold font was made for this draw alone.
+                  if (item.Mark) font.Dispose();
                
             }
             else
-               e.Graphics.DrawString(Items[e.Index].ToString(), e.Font, new SolidBrush(e.ForeColor), e.Bounds.Left + imgs.ImageSize.Width, e.Bounds.Top);
+               using (SolidBrush brush = new SolidBrush(e.ForeColor)) e.Graphics.DrawString(Items[e.Index].ToString(), e.Font, brush, e.Bounds.Left + imgs.ImageSize.Width, e.Bounds.Top);
          }
 
          base.OnDrawItem(e);
