@@ -306,7 +306,8 @@ namespace MeldaVex._0
                                 {
 
                                     // cmbday.Text must parse as an integer. Otherwise
-                                    // Convert.ToInt32 throws and the outer catch only logs it.
+                                    // Convert.ToInt32 throws, and the outer catch logs it and
+                                    // tells the user that the job was not added.
                                     cDate = DateTime.Now.Date.AddDays(Convert.ToInt32(cmbday.Text)).ToShortDateString();
                                 }
                                 else
@@ -415,9 +416,10 @@ namespace MeldaVex._0
             }
             catch (Exception ex)
             {
-                // Failures in this handler, including parse, IO and database errors, are only
-                // logged. The user sees no message.
+                // Failures in this handler, including parse, IO and database errors, are logged,
+                // and the user is told that the job was not added.
                 logger.ErrorException("CmdbackupAdd_Click", ex);
+                MessageBox.Show((resources1.GetString("S0011")), resources1.GetString("S0051"));
             }
         }
 
@@ -665,6 +667,7 @@ namespace MeldaVex._0
             catch (Exception ex)
             {
                 logger.ErrorException("btnhotSyncAdd_Click", ex);
+                MessageBox.Show((resources1.GetString("S0011")), resources1.GetString("S0051"), MessageBoxButtons.OK);
             }
         }
 
@@ -747,15 +750,15 @@ namespace MeldaVex._0
 
                 try
                 {
-                    // The fields are assigned before the save, so they hold the new values even
-                    // when AddIntoAutoShuttable returns false.
-                    autoshut_hour = cmbAutoShutHour.Text;
-                    autoshut_min = cmbAutoMin.Text;
-                    autoshut_type = "HOURS";
-                    b_result = globals.db.AddIntoAutoShuttable(autoshut_type, autoshut_hour, autoshut_min);
+                    b_result = globals.db.AddIntoAutoShuttable("HOURS", cmbAutoShutHour.Text, cmbAutoMin.Text);
                     if (b_result)
                     {
                         MessageBox.Show((resources1.GetString("S00101")), resources1.GetString("S0051"), MessageBoxButtons.OK);
+                        // As for disabling, the fields change only after a successful save, so a
+                        // failed save keeps the timer on its old setting and count.
+                        autoshut_hour = cmbAutoShutHour.Text;
+                        autoshut_min = cmbAutoMin.Text;
+                        autoshut_type = "HOURS";
                         // Resetting the counter restarts the countdown from the moment of
                         // confirmation instead of from program start.
                         timestart = 0;                  //Resetting Timer
