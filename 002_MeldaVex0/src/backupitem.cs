@@ -250,24 +250,26 @@ namespace MeldaVex._0
                 File.Delete(outputPath);
             }
 
-            Stream inputStream = new FileStream(inputPath, FileMode.Open, FileAccess.Read);
-            Stream outputStream = new FileStream(outputPath, FileMode.Create, FileAccess.Write);
-
-            int count = 1048576;
-
-            byte[] buffer = new byte[count];
-
-            count = inputStream.Read(buffer, 0, count);
-            while (count != 0)
+            // The using blocks close both files also when a read, a write or an abort stops the copy.
+            using (Stream inputStream = new FileStream(inputPath, FileMode.Open, FileAccess.Read))
+            using (Stream outputStream = new FileStream(outputPath, FileMode.Create, FileAccess.Write))
             {
-                transferedsize += count;
-                outputStream.Write(buffer, 0, count);
+                int count = 1048576;
+
+                byte[] buffer = new byte[count];
 
                 count = inputStream.Read(buffer, 0, count);
-                delegateUpdateStatus(this, BackupStatus.TRANSFERRING, "");
+                while (count != 0)
+                {
+                    transferedsize += count;
+                    outputStream.Write(buffer, 0, count);
+
+                    count = inputStream.Read(buffer, 0, count);
+                    delegateUpdateStatus(this, BackupStatus.TRANSFERRING, "");
+                }
+                inputStream.Close();
+                outputStream.Close();
             }
-            inputStream.Close();
-            outputStream.Close();
 
             FileInfo source = new FileInfo(inputPath);
             FileInfo destination = new FileInfo(outputPath);

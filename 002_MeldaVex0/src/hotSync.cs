@@ -289,13 +289,13 @@ namespace MeldaVex._0
                 string dstpath = dstdir.FullName;
                 string srcpath = srcDir.FullName;
 
-                if (!dstdir.Exists)
-                {
-                    dstdir.Create();
-                }
-
                 try
                 {
+                    if (!dstdir.Exists)
+                    {
+                        dstdir.Create();
+                    }
+
                     FileSystemInfo[] mysrcfile_and_dir, mydstfile_and_dir;
                     // Both listings are taken once, before any copying, so files copied during
                     // this call don't appear in them.
@@ -498,8 +498,8 @@ namespace MeldaVex._0
 
         /// <summary>
         /// Recursive worker for CopyDir2: creates Dst if needed, overwrites any file of the same
-        /// name, and reports TRANSFERRING after each file. An exception is only logged; it stops
-        /// the remaining entries of that folder without notifying up.
+        /// name, and reports TRANSFERRING after each file. An exception is logged and reported to
+        /// up as ERROR; it stops the remaining entries of that folder.
         /// </summary>
         private void copyDir3(String Src, String Dst)
         {
@@ -535,6 +535,7 @@ namespace MeldaVex._0
                 logger.ErrorException("copyDir3", e);
 
                 System.Diagnostics.Debug.WriteLine(e.Message);
+                up(this, SyncStatus.ERROR, e.Message);
             }
         }
 
@@ -671,20 +672,23 @@ namespace MeldaVex._0
             if (File.Exists(outputPath))
                 File.Delete(outputPath);
 
-            FileStream inputStream = new FileStream(inputPath, FileMode.Open, FileAccess.Read);
-            FileStream outputStream = new FileStream(outputPath, FileMode.Create, FileAccess.Write);
-            int byteToRead = 1024 * 1024;
-            Byte[] byteBuffer = new Byte[byteToRead];
-            byteToRead = inputStream.Read(byteBuffer, 0, byteToRead);
-            while (byteToRead > 0)
+            // The using blocks close both files also when a read or a write throws.
+            using (FileStream inputStream = new FileStream(inputPath, FileMode.Open, FileAccess.Read))
+            using (FileStream outputStream = new FileStream(outputPath, FileMode.Create, FileAccess.Write))
             {
-                transferedsize += byteToRead;
-                outputStream.Write(byteBuffer, 0, byteToRead);
+                int byteToRead = 1024 * 1024;
+                Byte[] byteBuffer = new Byte[byteToRead];
                 byteToRead = inputStream.Read(byteBuffer, 0, byteToRead);
-                up(this, SyncStatus.TRANSFERRING, "Transferring");
+                while (byteToRead > 0)
+                {
+                    transferedsize += byteToRead;
+                    outputStream.Write(byteBuffer, 0, byteToRead);
+                    byteToRead = inputStream.Read(byteBuffer, 0, byteToRead);
+                    up(this, SyncStatus.TRANSFERRING, "Transferring");
+                }
+                inputStream.Close();
+                outputStream.Close();
             }
-            inputStream.Close();
-            outputStream.Close();
         }
 
         #endregion
@@ -725,8 +729,8 @@ namespace MeldaVex._0
 
         /// <summary>
         /// Same per-level merge as sync1, with two differences. A top-level source subfolder named
-        /// sa is skipped and its name dropped from the destination entries. Errors are only logged;
-        /// up hears only of a missing source.
+        /// sa is skipped and its name dropped from the destination entries. Its own errors are only
+        /// logged; up hears only of a missing source and of a failed CopyDir2.
         /// </summary>
         public void bisync1(DirectoryInfo srcDir, DirectoryInfo dstdir,string sa)
         {
@@ -739,12 +743,12 @@ namespace MeldaVex._0
             {
                 string newdestpath = dstdir.FullName;
                 string newscrpath = srcDir.FullName;
-                if (!dstdir.Exists)
-                {
-                    dstdir.Create();
-                }
                 try
                 {
+                    if (!dstdir.Exists)
+                    {
+                        dstdir.Create();
+                    }
                     FileSystemInfo[] mysrcfile_and_dir, mydstfile_and_dir;
                     mysrcfile_and_dir = srcDir.GetFileSystemInfos();
                     mydstfile_and_dir = dstdir.GetFileSystemInfos();
