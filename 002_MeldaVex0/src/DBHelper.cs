@@ -649,13 +649,8 @@ namespace MeldaVex._0
                         // would report the same request again.
                         cmd.CommandText = "update tbl_DuplicateApp set mode='0'";
 
-                        int k;
-                        k = cmd.ExecuteNonQuery();
-                       
-                        {
-                            return true;
-
-                        }
+                        cmd.ExecuteNonQuery();
+                        return true;
                     }
                 }
 
@@ -695,7 +690,7 @@ namespace MeldaVex._0
                 {
                     cn.Open();
                 }
-                int i = cmd.ExecuteNonQuery();
+                cmd.ExecuteNonQuery();
 
                 
             }

@@ -95,7 +95,7 @@ namespace MeldaVex._0
                     {
                         // The icon is cloned before DestroyIcon frees the shell's handle, so the
                         // stored copy stays valid.
-                        ImageList.Images.Add(((System.Drawing.Icon)System.Drawing.Icon.FromHandle(shinfo.hIcon)).Clone() as System.Drawing.Icon);
+                        ImageList.Images.Add(System.Drawing.Icon.FromHandle(shinfo.hIcon).Clone() as System.Drawing.Icon);
                         User32API.DestroyIcon(shinfo.hIcon);
                         shellIcons.Add(shinfo.iIcon, shellIcons.Count);
                         iconindex = shellIcons.Count - 1;

@@ -414,7 +414,7 @@ namespace MeldaVex._0
                                 noOfdays = Convert.ToInt32(Item.dayofmonth);
 
                                 nextdate = DateTime.Now.Date;
-                                nextdate = nextdate.AddDays(Convert.ToInt32(noOfdays));
+                                nextdate = nextdate.AddDays(noOfdays);
                                 nextdate = nextdate.Date;
                                 strnextdate = nextdate.ToShortDateString();
                                 globals.db.UpdateFromHotSynctable(Item.id, strnextdate);
@@ -462,7 +462,7 @@ namespace MeldaVex._0
                                 noOfdays = Convert.ToInt32(Item.dayofmonth);
 
                                 nextdate = DateTime.Now.Date;
-                                nextdate = nextdate.AddDays(Convert.ToInt32(noOfdays));
+                                nextdate = nextdate.AddDays(noOfdays);
                                 nextdate = nextdate.Date;
                                 strnextdate = nextdate.ToShortDateString();
                                 globals.db.UpdateFromHotSynctable(Item.id, strnextdate);
@@ -545,7 +545,7 @@ namespace MeldaVex._0
                                 noOfdays = Convert.ToInt32(Item.dayofmonth);
 
                                 nextdate = DateTime.Now.Date;
-                                nextdate = nextdate.AddDays(Convert.ToInt32(noOfdays));
+                                nextdate = nextdate.AddDays(noOfdays);
                                 nextdate = nextdate.Date;
                                 strnextdate = nextdate.ToShortDateString();
                                 globals.db.UpdateFrombackuptable(Item.id, strnextdate);
@@ -587,7 +587,7 @@ namespace MeldaVex._0
                                 noOfdays = Convert.ToInt32(Item.dayofmonth);
 
                                 nextdate = DateTime.Now.Date;
-                                nextdate = nextdate.AddDays(Convert.ToInt32(noOfdays));
+                                nextdate = nextdate.AddDays(noOfdays);
                                 nextdate = nextdate.Date;
                                 strnextdate = nextdate.ToShortDateString();
                                 globals.db.UpdateFrombackuptable(Item.id, strnextdate);

@@ -36,19 +36,19 @@ namespace MeldaVex._0
         /// </summary>
         private void CmdChooseSource_MouseEnter(object sender, EventArgs e)
         {
-            CmdChooseSource.BackgroundImage = (Image)(Properties.Resources.browse_mouse);
+            CmdChooseSource.BackgroundImage = Properties.Resources.browse_mouse;
         }
         private void CmdChooseSource_MouseLeave(object sender, EventArgs e)
         {
-            CmdChooseSource.BackgroundImage = (Image)(Properties.Resources.browse);
+            CmdChooseSource.BackgroundImage = Properties.Resources.browse;
         }
         private void CmdChooseDest_MouseEnter(object sender, EventArgs e)
         {
-            CmdChooseDest.BackgroundImage = (Image)(Properties.Resources.browse_mouse);
+            CmdChooseDest.BackgroundImage = Properties.Resources.browse_mouse;
         }
         private void CmdChooseDest_MouseLeave(object sender, EventArgs e)
         {
-            CmdChooseDest.BackgroundImage = (Image)(Properties.Resources.browse);
+            CmdChooseDest.BackgroundImage = Properties.Resources.browse;
         }
         private void CmdbackupAdd_MouseLeave(object sender, EventArgs e)
         {
@@ -85,21 +85,21 @@ namespace MeldaVex._0
         {
             // The sync browse buttons share the same language-neutral browse images as the backup
             // ones.
-            btnhotSyncBrowse1.BackgroundImage = (Image)(Properties.Resources.browse_mouse);
+            btnhotSyncBrowse1.BackgroundImage = Properties.Resources.browse_mouse;
         }
 
         private void btnhotSyncBrowse1_MouseLeave(object sender, EventArgs e)
         {
-            btnhotSyncBrowse1.BackgroundImage = (Image)(Properties.Resources.browse);
+            btnhotSyncBrowse1.BackgroundImage = Properties.Resources.browse;
         }
         private void btnhotSyncBrowse2_MouseEnter(object sender, EventArgs e)
         {
-            btnhotSyncBrowse2.BackgroundImage = (Image)(Properties.Resources.browse_mouse);
+            btnhotSyncBrowse2.BackgroundImage = Properties.Resources.browse_mouse;
         }
 
         private void btnhotSyncBrowse2_MouseLeave(object sender, EventArgs e)
         {
-            btnhotSyncBrowse2.BackgroundImage = (Image)(Properties.Resources.browse);
+            btnhotSyncBrowse2.BackgroundImage = Properties.Resources.browse;
         }
 
         private void btnhotSyncAdd_MouseEnter(object sender, EventArgs e)
@@ -255,7 +255,7 @@ namespace MeldaVex._0
                             }
                             // Minutes are zero-padded but hours are not, so 9:05 is stored as
                             // "9:05" and 14:30 as "14:30".
-                            if (Convert.ToInt32(tmpAssignBackupDate.Value.TimeOfDay.Minutes) < 10)
+                            if (tmpAssignBackupDate.Value.TimeOfDay.Minutes < 10)
                             {
                                 cTime = tmpAssignBackupDate.Value.TimeOfDay.Hours + ":0" + tmpAssignBackupDate.Value.TimeOfDay.Minutes;
 
@@ -281,7 +281,7 @@ namespace MeldaVex._0
                                 MessageBox.Show((resources1.GetString("S0004")), resources1.GetString("S0051"));
                                 return;
                             }
-                            if (Convert.ToInt32(tmpAssignBackupDay.Value.TimeOfDay.Minutes) < 10)
+                            if (tmpAssignBackupDay.Value.TimeOfDay.Minutes < 10)
                             {
                                 cTime = tmpAssignBackupDay.Value.TimeOfDay.Hours + ":0" + tmpAssignBackupDay.Value.TimeOfDay.Minutes;
 
@@ -373,7 +373,7 @@ namespace MeldaVex._0
                     string DriveFormat = "";
                     // Format is checked on the drive roots. A source drive reported as RAW (no
                     // recognised file system) stops the save.
-                    DriveFormat = BackupDll.functions.checkdriveFormat(di.Root.FullName.ToString());
+                    DriveFormat = BackupDll.functions.checkdriveFormat(di.Root.FullName);
                     if (DriveFormat == "RAW")
                     {
                         MessageBox.Show((resources1.GetString("S0008")), resources1.GetString("S0051"));
@@ -382,7 +382,7 @@ namespace MeldaVex._0
                     }
                     // The same RAW check is applied to the destination drive, with its own
                     // message.
-                    DriveFormat = BackupDll.functions.checkdriveFormat(desInfo.Root.FullName.ToString());
+                    DriveFormat = BackupDll.functions.checkdriveFormat(desInfo.Root.FullName);
                     if (DriveFormat == "RAW")
                     {
                         MessageBox.Show((resources1.GetString("S0009")), resources1.GetString("S0051"));
@@ -558,7 +558,7 @@ namespace MeldaVex._0
                             }
                             // Same H:MM formatting as backup jobs, so both tables store times in
                             // one shape.
-                            if (Convert.ToInt32(tmphotSynctime1.Value.TimeOfDay.Minutes) < 10)
+                            if (tmphotSynctime1.Value.TimeOfDay.Minutes < 10)
                             {
                                 cTime = tmphotSynctime1.Value.TimeOfDay.Hours + ":0" + tmphotSynctime1.Value.TimeOfDay.Minutes;
 
@@ -588,7 +588,7 @@ namespace MeldaVex._0
                                 return;
                             }
 
-                            if (Convert.ToInt32(tmphotSynctime2.Value.TimeOfDay.Minutes) < 10)
+                            if (tmphotSynctime2.Value.TimeOfDay.Minutes < 10)
                             {
                                 cTime = tmphotSynctime2.Value.TimeOfDay.Hours + ":0" + tmphotSynctime2.Value.TimeOfDay.Minutes;
 
@@ -948,7 +948,6 @@ namespace MeldaVex._0
                 this.tmrAutoshut.Enabled = false;
                 myMessagebox myMessagebox = new myMessagebox((resources1.GetString("S0014")), resources1.GetString("S0051"));
                 myMessagebox.ShowDialog();
-                ManagementBaseObject outParams = null;
                 // The shutdown is done through the WMI class Win32_OperatingSystem and its
                 // Win32Shutdown method.
                 ManagementClass sysOS = new ManagementClass("Win32_OperatingSystem");
@@ -963,7 +962,7 @@ namespace MeldaVex._0
                 // step are caught and logged.
                 foreach (ManagementObject manObj in sysOS.GetInstances())
                 {
-                    outParams = manObj.InvokeMethod("Win32Shutdown", mboShutdownParams, null);
+                    manObj.InvokeMethod("Win32Shutdown", mboShutdownParams, null);
 
                 }
             }

@@ -515,9 +515,8 @@ namespace MeldaVex._0
                                 // this only captures the present hour and minute as H:mm. For
                                 // example, 9:05 gives "9:05" and 14:30 gives "14:30".
                                 DateTimePicker dtp = new DateTimePicker();
-                                String min = dtp.Value.TimeOfDay.Minutes.ToString();
                                 String sctime;
-                                if (Convert.ToInt32(min) < 10)
+                                if (dtp.Value.TimeOfDay.Minutes < 10)
                                 {
                                     sctime = dtp.Value.TimeOfDay.Hours.ToString() + ":0" + dtp.Value.TimeOfDay.Minutes.ToString();
 
@@ -556,7 +555,7 @@ namespace MeldaVex._0
                                 // missed in between are not caught up.
                                 int day = Convert.ToInt32(dt.Rows[i].ItemArray[3].ToString());
                                 DateTime dateTime = (DateTime.Now).Date;
-                                DateTime addedDay = dateTime.AddDays(Convert.ToInt32(day));
+                                DateTime addedDay = dateTime.AddDays(day);
                                 // Written as a short date in the current culture's format, which
                                 // is the same culture Convert.ToDateTime uses to read column 4
                                 // back on the next pass.
@@ -571,9 +570,8 @@ namespace MeldaVex._0
                             else //Change backup schedule date/time for all -- Bug#513
                             {
                                 DateTimePicker dtp = new DateTimePicker();
-                                String min = dtp.Value.TimeOfDay.Minutes.ToString();
                                 String sctime;
-                                if (Convert.ToInt32(min) < 10)
+                                if (dtp.Value.TimeOfDay.Minutes < 10)
                                 {
                                     sctime = dtp.Value.TimeOfDay.Hours.ToString() + ":0" + dtp.Value.TimeOfDay.Minutes.ToString();
 
@@ -599,7 +597,7 @@ namespace MeldaVex._0
                                     // unprocessed.
                                     int day = Convert.ToInt32(dt.Rows[i].ItemArray[3].ToString());
                                     DateTime dateTime = (DateTime.Now).Date;
-                                    DateTime addedDay = dateTime.AddDays(Convert.ToInt32(day));
+                                    DateTime addedDay = dateTime.AddDays(day);
                                     String addday = addedDay.Date.ToShortDateString();
 
                                     globals.db.UpdateFrombackuptable(Convert.ToInt32(dt.Rows[i].ItemArray[0].ToString()), addday);
@@ -728,9 +726,8 @@ namespace MeldaVex._0
                             else //Change backup schedule date/time for all -- Bug#513
                             {
                                 DateTimePicker dtp = new DateTimePicker();
-                                String min = dtp.Value.TimeOfDay.Minutes.ToString();
                                 String sctime;
-                                if (Convert.ToInt32(min) < 10)
+                                if (dtp.Value.TimeOfDay.Minutes < 10)
                                 {
                                     sctime = dtp.Value.TimeOfDay.Hours.ToString() + ":0" + dtp.Value.TimeOfDay.Minutes.ToString();
 
@@ -761,7 +758,7 @@ namespace MeldaVex._0
                             {
                                 int day = Convert.ToInt32(dt.Rows[i].ItemArray[3].ToString());
                                 DateTime dateTime = (DateTime.Now).Date;
-                                DateTime addedDay = dateTime.AddDays(Convert.ToInt32(day));
+                                DateTime addedDay = dateTime.AddDays(day);
                                 String addday = addedDay.Date.ToShortDateString();
 
                                 // Next date counts from today: an interval of 3 read on day 10
@@ -773,9 +770,8 @@ namespace MeldaVex._0
                             else //Change backup schedule date/time for all -- Bug#513
                             {
                                 DateTimePicker dtp = new DateTimePicker();
-                                String min = dtp.Value.TimeOfDay.Minutes.ToString();
                                 String sctime;
-                                if (Convert.ToInt32(min) < 10)
+                                if (dtp.Value.TimeOfDay.Minutes < 10)
                                 {
                                     sctime = dtp.Value.TimeOfDay.Hours.ToString() + ":0" + dtp.Value.TimeOfDay.Minutes.ToString();
 
@@ -795,7 +791,7 @@ namespace MeldaVex._0
 
                                     int day = Convert.ToInt32(dt.Rows[i].ItemArray[3].ToString());
                                     DateTime dateTime = (DateTime.Now).Date;
-                                    DateTime addedDay = dateTime.AddDays(Convert.ToInt32(day));
+                                    DateTime addedDay = dateTime.AddDays(day);
                                     String addday = addedDay.Date.ToShortDateString();
 
                                     globals.db.UpdateFromHotSynctable(Convert.ToInt32(dt.Rows[i].ItemArray[0].ToString()), addday);

@@ -160,18 +160,16 @@ namespace MeldaVex._0
         /// <summary>
         /// Recursively mirrors DirectoryToCopy into the given folder. It creates the folder, copies
         /// its files over any existing ones, then recurses into each subfolder, so
-        /// C:\Data\Sub\a.txt lands in X:\Data\Sub\a.txt. The local SourcePath holds the destination
-        /// folder and hides the property of the same name.
+        /// C:\Data\Sub\a.txt lands in X:\Data\Sub\a.txt.
         /// </summary>
         public void CopyDirectory(DirectoryInfo DirectoryToCopy, string DestinationPath)
         {
-            string SourcePath = DestinationPath;
             FileInfo files;
             DirectoryInfo directory;
 
-            if (!Directory.Exists(SourcePath))
+            if (!Directory.Exists(DestinationPath))
             {
-                Directory.CreateDirectory(SourcePath);
+                Directory.CreateDirectory(DestinationPath);
             }
 
             FileInfo[] FileToCopy = DirectoryToCopy.GetFiles();
@@ -181,7 +179,7 @@ namespace MeldaVex._0
                 // A TRANSFERRING update is sent before and after each file, on top of the
                 // per-chunk updates in FileCopy.
                 delegateUpdateStatus(this, BackupStatus.TRANSFERRING, "");
-                FileCopy(files.FullName, SourcePath + Path.DirectorySeparatorChar + files.Name);
+                FileCopy(files.FullName, DestinationPath + Path.DirectorySeparatorChar + files.Name);
                 delegateUpdateStatus(this, BackupStatus.TRANSFERRING, "");
             }
 
@@ -189,7 +187,7 @@ namespace MeldaVex._0
             for (int ii = 0; ii < DirectoryToCopies.Length; ii++)
             {
                 directory = DirectoryToCopies[ii];
-                CopyDirectory(directory, SourcePath + Path.DirectorySeparatorChar + directory.Name);
+                CopyDirectory(directory, DestinationPath + Path.DirectorySeparatorChar + directory.Name);
             }
         }
 

@@ -506,7 +506,6 @@ namespace MeldaVex._0
             try
             {
                 String[] Files;
-                Files = null;
                 Files = Directory.GetFileSystemEntries(Src);
                 if (!Directory.Exists(Dst))
                     Directory.CreateDirectory(Dst);
@@ -552,7 +551,7 @@ namespace MeldaVex._0
             DriveInfo[] allDrives = DriveInfo.GetDrives();
             foreach (DriveInfo d in allDrives)
             {
-                if (d.Name.ToString() == drname.ToUpper().ToString())
+                if (d.Name == drname.ToUpper())
                 {
                     return true;
                 }
