@@ -1,11 +1,11 @@
 /*
  * Mirrors one folder tree into another on a background thread, either one way or with changes
- * flowing both ways, and reports each step through the up callback. Startbackup runs sync5 on a
- * new thread. sync5 checks both paths, creates the destination if needed, then picks a walker from
- * Direction: sync2 for one-way copies and sync1 for two-way. Each walker lists both folders,
- * matches entries by name, compares UTC last-write times with a small tolerance, recurses into
- * subfolders, and copies whole trees through CopyDir2 and copyDir3. The up delegate must be set
- * before a run starts, since every step calls it without a check.
+ * flowing both ways, and reports each step through the up callback. Startbackup runs syncFolders on
+ * a new thread. syncFolders checks both paths, creates the destination if needed, then picks a
+ * walker from Direction: syncOneWay for one-way copies and syncTwoWay for two-way. Each walker
+ * lists both folders, matches entries by name, compares UTC last-write times with a small
+ * tolerance, recurses into subfolders, and copies whole trees through CopyDirInto and copyDirTree.
+ * The up delegate must be set before a run starts, since every step calls it without a check.
  */
 using System;
 using System.Collections;
@@ -26,8 +26,8 @@ namespace MeldaVex._0
     {
         /// <summary>
         /// Seconds a destination file may be newer than its source and still count as unchanged; on
-        /// the other side only 1 second is tolerated, as the comparisons in sync1, sync2 and
-        /// bisync1 show.
+        /// the other side only 1 second is tolerated, as the comparisons in syncTwoWay, syncOneWay
+        /// and bisyncPass show.
         /// </summary>
         const int NB_SECOND_SLACK = 15;
 
@@ -63,8 +63,8 @@ namespace MeldaVex._0
         public long transferedsize;
         string _action;
         /// <summary>
-        /// sync5 acts only on "UniDirection" or "Bilateral"; any other value ends the run without a
-        /// status report.
+        /// syncFolders acts only on "UniDirection" or "Bilateral"; any other value ends the run
+        /// without a status report.
         /// </summary>
         string _Direction;
 
@@ -160,8 +160,8 @@ namespace MeldaVex._0
         #region function
         public void stopbackup()
         {
-            // Thread.Abort raises ThreadAbortException inside sync5, which logs it without calling
-            // up, so a stopped run sends neither ERROR nor COMPLETE.
+            // Thread.Abort raises ThreadAbortException inside syncFolders, which logs it without
+            // calling up, so a stopped run sends neither ERROR nor COMPLETE.
             thread.Abort();
         }
 
@@ -170,7 +170,7 @@ namespace MeldaVex._0
             // The start time is taken before the thread runs, so it marks the launch rather than
             // the first copy.
             _startDateTime = DateTime.Now;
-            ThreadStart thstart = new ThreadStart(sync5);
+            ThreadStart thstart = new ThreadStart(syncFolders);
             thread = new Thread(thstart);
             // A background thread does not keep the process alive, so closing the application also
             // ends a running sync.
@@ -185,12 +185,12 @@ namespace MeldaVex._0
         /// "Success" still follows when some files failed; only an exception that escapes them
         /// reaches the outer catch and sends ERROR.
         /// </summary>
-        public void sync5()
+        public void syncFolders()
         {
             try
             {
-                // Never set to true here, so the Bilateral branch always runs sync1, and sync5
-                // never reaches Bisync.
+                // Never set to true here, so the Bilateral branch always runs syncTwoWay, and
+                // syncFolders never reaches Bisync.
                 bool fromsource = false;
                 string mysourceselection;
                 string mydestselection;
@@ -227,7 +227,7 @@ namespace MeldaVex._0
                 {
                     DirectoryInfo myoriginalDirectory = new DirectoryInfo(mysourceselection);
                     DirectoryInfo mydestDirectory = new DirectoryInfo(mydestselection);
-                    sync2(myoriginalDirectory, mydestDirectory);
+                    syncOneWay(myoriginalDirectory, mydestDirectory);
                     up(this, SyncStatus.COMPLETE, "Success");
                 }
                 else if (_Direction == "Bilateral")
@@ -243,9 +243,9 @@ namespace MeldaVex._0
                     {
                         DirectoryInfo myoriginalDirectory = new DirectoryInfo(mysourceselection);
                         DirectoryInfo mydestDirectory = new DirectoryInfo(mydestselection);
-                        // sync1 copies newer files in each direction and brings destination-only
-                        // entries back into the source.
-                        sync1(myoriginalDirectory, mydestDirectory);
+                        // syncTwoWay copies newer files in each direction and brings
+                        // destination-only entries back into the source.
+                        syncTwoWay(myoriginalDirectory, mydestDirectory);
                         up(this, SyncStatus.COMPLETE, "Success");
                     }
                 }
@@ -254,7 +254,7 @@ namespace MeldaVex._0
             {
                 // Reached when stopbackup aborts the thread; the runtime raises the exception
                 // again after this block, and up receives no status.
-                logger.ErrorException("sync5", e);
+                logger.ErrorException("syncFolders", e);
 
                 System.Diagnostics.Debug.WriteLine(e.Message);
             }
@@ -262,21 +262,21 @@ namespace MeldaVex._0
             {
                 // Any other failure outside the walkers is logged and sent to up as ERROR with the
                 // exception text.
-                logger.ErrorException("sync5", e);
+                logger.ErrorException("syncFolders", e);
                 System.Diagnostics.Debug.WriteLine(e.Message);
                 up(this, SyncStatus.ERROR, e.Message);
 
             }
         }
 
-        #region sync1
+        #region syncTwoWay
         /// <summary>
         /// Two-way merge of one folder level that recurses into subfolders. Files are matched by
         /// name, and the newer copy overwrites the older one on the other side. Source-only files
         /// go to the destination, and destination-only files and folders go back to the source. A
         /// missing source only reports ERROR; a missing destination is created first.
         /// </summary>
-        public void sync1(DirectoryInfo srcDir, DirectoryInfo dstdir)
+        public void syncTwoWay(DirectoryInfo srcDir, DirectoryInfo dstdir)
         {
 
             if (!srcDir.Exists)
@@ -417,7 +417,7 @@ namespace MeldaVex._0
                         {
                             // Subfolders recurse into a destination path built from the same name;
                             // the recursive call creates that folder if it is missing.
-                            sync1((DirectoryInfo)newersrcdandf, new DirectoryInfo(dstpath + "\\" + newersrcdandf.Name));
+                            syncTwoWay((DirectoryInfo)newersrcdandf, new DirectoryInfo(dstpath + "\\" + newersrcdandf.Name));
                             // Dropping the folder name keeps the leftover pass from copying the
                             // whole folder back to the source.
                             mydstdictionary.Remove(newersrcdandf.Name);
@@ -458,9 +458,9 @@ namespace MeldaVex._0
                             if (dst_dir_info.Exists)
                             {
                                 // srcpath has no trailing separator unless it is a drive root, so
-                                // CopyDir2 appends the folder's own name: D:\B\Extra lands in
+                                // CopyDirInto appends the folder's own name: D:\B\Extra lands in
                                 // C:\A\Extra.
-                                this.CopyDir2(dst_dir_info.FullName, srcpath);
+                                this.CopyDirInto(dst_dir_info.FullName, srcpath);
 
                             }
                         }
@@ -471,7 +471,7 @@ namespace MeldaVex._0
                 {
                     // A failure while listing or creating folders ends only this level; callers
                     // higher up carry on with their own entries.
-                    logger.ErrorException("sync1", e);
+                    logger.ErrorException("syncTwoWay", e);
                     System.Diagnostics.Debug.WriteLine(e.Message);
                     up(this, SyncStatus.ERROR, e.Message);
                 }
@@ -483,7 +483,7 @@ namespace MeldaVex._0
         /// of Src is added to it, so Src D:\B\Extra with Dst C:\A gives C:\A\Extra\. When Dst
         /// already ends with a separator, it is used as the target as given.
         /// </summary>
-        public void CopyDir2(string Src, string Dst)
+        public void CopyDirInto(string Src, string Dst)
         {
             if (!Dst.EndsWith(Path.DirectorySeparatorChar.ToString()))
             {
@@ -493,15 +493,15 @@ namespace MeldaVex._0
                 Dst = (Dst + Path.DirectorySeparatorChar);
                 Dst = Dst + sourceSplit1 + Path.DirectorySeparatorChar;
             }
-            copyDir3(Src, Dst);
+            copyDirTree(Src, Dst);
         }
 
         /// <summary>
-        /// Recursive worker for CopyDir2: creates Dst if needed, overwrites any file of the same
+        /// Recursive worker for CopyDirInto: creates Dst if needed, overwrites any file of the same
         /// name, and reports TRANSFERRING after each file. An exception is logged and reported to
         /// up as ERROR; it stops the remaining entries of that folder.
         /// </summary>
-        private void copyDir3(String Src, String Dst)
+        private void copyDirTree(String Src, String Dst)
         {
             try
             {
@@ -517,7 +517,7 @@ namespace MeldaVex._0
                     // Sub directories
                     if (Directory.Exists(Element))
                     {
-                        copyDir3(Element, Dst + Path.GetFileName(Element));
+                        copyDirTree(Element, Dst + Path.GetFileName(Element));
                     }
                     // Files in directory
                     else
@@ -531,7 +531,7 @@ namespace MeldaVex._0
             }
             catch (Exception e)
             {
-                logger.ErrorException("copyDir3", e);
+                logger.ErrorException("copyDirTree", e);
 
                 System.Diagnostics.Debug.WriteLine(e.Message);
                 up(this, SyncStatus.ERROR, e.Message);
@@ -560,14 +560,14 @@ namespace MeldaVex._0
         }
 
         #endregion
-        #region sync2
+        #region syncOneWay
         //UNI-directional
-        object sync2(DirectoryInfo srcDir, DirectoryInfo dstdir)
+        object syncOneWay(DirectoryInfo srcDir, DirectoryInfo dstdir)
         {
             // One-way copy of srcDir into dstdir that recurses into subfolders. Source files
             // missing from the destination, or whose times differ beyond the tolerance, are copied
             // over. Destination-only entries are left alone and nothing is deleted. Returns 1 when
-            // this level finishes and -1 after a reported failure; sync5 ignores the value.
+            // this level finishes and -1 after a reported failure; syncFolders ignores the value.
             try
             {
                 string dstpath = dstdir.FullName;
@@ -628,7 +628,7 @@ namespace MeldaVex._0
                             }
                             catch (Exception e)
                             {
-                                logger.ErrorException("sync2", e);
+                                logger.ErrorException("syncOneWay", e);
                                 System.Diagnostics.Debug.WriteLine(e.Message);
                                 up(this, SyncStatus.ERROR, e.Message);
                             }
@@ -640,7 +640,7 @@ namespace MeldaVex._0
                     {
                         // The recursion's own 1 or -1 is not checked, so a failing subfolder does
                         // not stop this level.
-                        sync2((DirectoryInfo)newersrcdandf, new DirectoryInfo(dstpath + "\\" + newersrcdandf.Name));
+                        syncOneWay((DirectoryInfo)newersrcdandf, new DirectoryInfo(dstpath + "\\" + newersrcdandf.Name));
 
                         mydstdictionary.Remove(newersrcdandf.Name);
                     }
@@ -649,7 +649,7 @@ namespace MeldaVex._0
             }
             catch (Exception e)
             {
-                logger.ErrorException("sync2", e);
+                logger.ErrorException("syncOneWay", e);
 
                 System.Diagnostics.Debug.WriteLine(e.Message);
                 up(this, SyncStatus.ERROR, e.Message);
@@ -691,7 +691,7 @@ namespace MeldaVex._0
         }
 
         #endregion
-        #region sync2
+        #region Bisync
         //bi-directional
         public void Bisync(DirectoryInfo srcDir1, DirectoryInfo dstdir1)
         {
@@ -700,7 +700,7 @@ namespace MeldaVex._0
             // Two-way sync that nests each folder inside the other. The source tree is merged into
             // a subfolder of the destination named after the source, then the destination tree
             // into a subfolder of the source named after the destination. C:\A and D:\B, for
-            // example, run bisync1(C:\A, D:\B\A, "B") and then bisync1(D:\B, C:\A\B, "A").
+            // example, run bisyncPass(C:\A, D:\B\A, "B") and then bisyncPass(D:\B, C:\A\B, "A").
             if (!srcDir1.Exists)
             {
                 up(this, SyncStatus.ERROR, "Source was not found");
@@ -716,22 +716,22 @@ namespace MeldaVex._0
                 DirectoryInfo mydstdir = new DirectoryInfo(dstpath + "\\" + s2);
                 // Passing the destination's name makes this pass skip C:\A\B, the nest the second
                 // pass keeps inside the source, so the two nests aren't copied into each other.
-                bisync1(mysrcdir, mydstdir,s1);
+                bisyncPass(mysrcdir, mydstdir,s1);
                 DirectoryInfo mysrcdir1 = new DirectoryInfo(dstpath);
                 DirectoryInfo mydstdir1 = new DirectoryInfo(srcpath + "\\" + s1);
                 // This runs after the first pass, so D:\B\A, just written, is in this listing and
                 // is skipped by its name.
-                bisync1(mysrcdir1, mydstdir1,s2);
+                bisyncPass(mysrcdir1, mydstdir1,s2);
 
             }
         }
 
         /// <summary>
-        /// Same per-level merge as sync1, with two differences. A top-level source subfolder named
-        /// sa is skipped and its name dropped from the destination entries. Its own errors are only
-        /// logged; up hears only of a missing source and of a failed CopyDir2.
+        /// Same per-level merge as syncTwoWay, with two differences. A top-level source subfolder
+        /// named sa is skipped and its name dropped from the destination entries. Its own errors
+        /// are only logged; up hears only of a missing source and of a failed CopyDirInto.
         /// </summary>
-        public void bisync1(DirectoryInfo srcDir, DirectoryInfo dstdir,string sa)
+        public void bisyncPass(DirectoryInfo srcDir, DirectoryInfo dstdir,string sa)
         {
 
             if (!srcDir.Exists)
@@ -780,9 +780,9 @@ namespace MeldaVex._0
 
                                 double v = (oldersrcdandf.LastWriteTimeUtc.Subtract(newersrcdandf.LastWriteTimeUtc).TotalSeconds);
 
-                                // Same test as sync1: a destination older by more than 1 second
-                                // receives the source file, one newer by more than 15 seconds is
-                                // sent back, and anything between is left alone.
+                                // Same test as syncTwoWay: a destination older by more than 1
+                                // second receives the source file, one newer by more than 15
+                                // seconds is sent back, and anything between is left alone.
                                 if ((v < -1) | (v > NB_SECOND_SLACK))
                                 {
                                     srcDSTSeconddifferent = v;
@@ -833,7 +833,7 @@ namespace MeldaVex._0
                                 catch (Exception e)
                                 {
                                     // Copy failures here are logged only; up is not told.
-                                    logger.ErrorException("bisync1", e);
+                                    logger.ErrorException("bisyncPass", e);
 
                                     System.Diagnostics.Debug.WriteLine(e.Message);
                                 }
@@ -854,7 +854,7 @@ namespace MeldaVex._0
                             {
                                 // Nested levels pass an empty string for sa, so the skip applies
                                 // only at the top level.
-                                bisync1((DirectoryInfo)newersrcdandf, new DirectoryInfo(newdestpath + "\\" + newersrcdandf.Name),"");
+                                bisyncPass((DirectoryInfo)newersrcdandf, new DirectoryInfo(newdestpath + "\\" + newersrcdandf.Name),"");
                                 mydstdictionary.Remove(newersrcdandf.Name);
                             }
 
@@ -883,7 +883,7 @@ namespace MeldaVex._0
                             }
                             catch (Exception e)
                             {
-                                logger.ErrorException("bisync1", e);
+                                logger.ErrorException("bisyncPass", e);
 
                                 System.Diagnostics.Debug.WriteLine(e.Message);
                             }
@@ -894,9 +894,9 @@ namespace MeldaVex._0
                             DirectoryInfo dst_dir_info = (DirectoryInfo)de.Value;
                             if (dst_dir_info.Exists)
                             {
-                                // As in sync1, CopyDir2 appends the folder's own name to
+                                // As in syncTwoWay, CopyDirInto appends the folder's own name to
                                 // newscrpath, so the folder comes back as a folder.
-                                this.CopyDir2(dst_dir_info.FullName, newscrpath);
+                                this.CopyDirInto(dst_dir_info.FullName, newscrpath);
 
                             }
                         }
@@ -907,7 +907,7 @@ namespace MeldaVex._0
                 {
                     // A failure while listing or creating folders ends this level and is only
                     // logged.
-                    logger.ErrorException("bisync1", e);
+                    logger.ErrorException("bisyncPass", e);
 
                     System.Diagnostics.Debug.WriteLine(e.Message);
                 }
