@@ -59,7 +59,7 @@ Imports Microsoft.Win32
         ' occurs last. 
         MyBase.Rollback(mySavedState)
 
-        Dim RollProgress() As System.Diagnostics.Process
+        Dim RollProcesses() As System.Diagnostics.Process
         Dim RollTask As System.Diagnostics.Process
 
         ' Processes are matched by image name without the .exe extension, and an empty result
@@ -67,9 +67,9 @@ Imports Microsoft.Win32
         ' keep running.
         Try
             ' Enumerate all instances of the SyncQuick Installer application.
-            RollProgress = System.Diagnostics.Process.GetProcessesByName("SyncQuick Installer")
+            RollProcesses = System.Diagnostics.Process.GetProcessesByName("SyncQuick Installer")
             
-            For Each RollTask In RollProgress
+            For Each RollTask In RollProcesses
                 RollTask.Kill()
             Next
         Catch ex As Exception
@@ -92,16 +92,16 @@ Imports Microsoft.Win32
         Catch ex As Exception
 
         End Try
-        Dim GetInstallingProgress() As System.Diagnostics.Process
-        Dim IFCloserProcess As System.Diagnostics.Process
+        Dim InstallingProcesses() As System.Diagnostics.Process
+        Dim InstallingProcess As System.Diagnostics.Process
         ' The setup process is ended before the main app starts, so the app is not running
         ' alongside it.
         Try
             ' Enumerate all instances of the SyncQuick Installer application.
-            GetInstallingProgress = System.Diagnostics.Process.GetProcessesByName("SyncQuick Installer")
+            InstallingProcesses = System.Diagnostics.Process.GetProcessesByName("SyncQuick Installer")
 
-            For Each IFCloserProcess In GetInstallingProgress
-                IFCloserProcess.Kill()
+            For Each InstallingProcess In InstallingProcesses
+                InstallingProcess.Kill()
             Next
         Catch ex As Exception
 
@@ -126,15 +126,15 @@ Imports Microsoft.Win32
         Catch ex As Exception
 
         End Try
-        Dim BackupProgress() As System.Diagnostics.Process
+        Dim BackupProcesses() As System.Diagnostics.Process
         Dim BackupProcess As System.Diagnostics.Process
-        Dim StartUpProgress() As System.Diagnostics.Process
+        Dim StartUpProcesses() As System.Diagnostics.Process
         Dim StartUpProcess As System.Diagnostics.Process
 
         Try
-            BackupProgress = System.Diagnostics.Process.GetProcessesByName("MeldaVex")
+            BackupProcesses = System.Diagnostics.Process.GetProcessesByName("MeldaVex")
 
-            For Each BackupProcess In BackupProgress
+            For Each BackupProcess In BackupProcesses
                 BackupProcess.Kill()
             Next
         Catch ex As Exception
@@ -144,9 +144,9 @@ Imports Microsoft.Win32
         ' This is kept separate from the Try above, so an error while ending the main app still
         ' lets the startup helper be ended.
         Try
-            StartUpProgress = System.Diagnostics.Process.GetProcessesByName("BackUpStartUp")
+            StartUpProcesses = System.Diagnostics.Process.GetProcessesByName("BackUpStartUp")
 
-            For Each StartUpProcess In StartUpProgress
+            For Each StartUpProcess In StartUpProcesses
                 StartUpProcess.Kill()
             Next
         Catch ex As Exception

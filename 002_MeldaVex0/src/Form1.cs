@@ -2,7 +2,7 @@
  * Declares the main window's state: the controls for four screens (backup, hot sync, settings with
  * shutdown and language, and drive locking), the timers, tray icon, menu, grids and data sets,
  * plus a few stored values. Dispose releases the component container and then lets the base form
- * clean up. Each Double-Buffer control is a project type, with no further detail shown here.
+ * clean up.
  */
 using System.Data;
 using System.Drawing.Printing;
@@ -177,11 +177,7 @@ namespace MeldaVex._0
 		/// </summary>
 		private System.DateTime backupTickedTo;
 		private System.DateTime hotSyncTickedTo;
-		/// <summary>
-		/// This is the same type as the one on the next line. System.Data is imported, so the full
-		/// name changes nothing.
-		/// </summary>
-		private System.Data.DataSet dsTask;
+		private DataSet dsTask;
 		/// <summary>
 		/// This data set is public, unlike the other state, so any holder of the form can replace
 		/// or edit the sync rows.
