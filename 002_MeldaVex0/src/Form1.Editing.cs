@@ -532,8 +532,6 @@ namespace MeldaVex._0
                 if (!(string.IsNullOrEmpty(txtHostSyncsource.Text) | string.IsNullOrEmpty(txtHostSyncDest.Text)))
                 {
 
-                    string course = txtHostSyncsource.Text;
-                    string coDest = txtHostSyncDest.Text;
                     if (radHotSyncAutoSchedule.Checked == true)
                     {
                         //conditions for schedule backup by date
